@@ -28,7 +28,7 @@ Public Class Buffer
     ''' </summary>
     Public Function LoadPriceLists() As DataTable
         Try
-            Dim sSql As String = LiveLineD20.DLLObjects.LoadQuery(AppEnums.Query.GET_PRICE_LISTS)
+            Dim sSql As String = LiveLineD20.DLLObjects.LoadQuery.GetQuery(AppEnums.Query.GET_PRICE_LISTS)
             _PriceList = LiveLineD20.DLLObjects.DB.ExecuteQuery(sSql, True)
         Catch ex As Exception
             LiveLineD20.LiveLine20Functions.ShowError(Err())

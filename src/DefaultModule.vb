@@ -350,7 +350,7 @@ Module DefaultModule
                 dtRows = dtQueryYear.Select("ItemMAutoID='" & r("ItemMAutoID").ToString & "' AND SubItemID=" & r("SubItemID") & " AND DepartmentAutoID='" & r("DepartmentAutoID").ToString & "'")
                 ' Item has no current-year row, so a new row is built from last year's row.
                 If dtRows.Length = 0 Then
-                    MyItem = New StockLevel(Nothing)
+                    MyItem = New StockLevel()
                     MyItem.StockLevelAutoID = Guid.NewGuid.ToString
                     MyItem.ItemMAutoID = r("ItemMAutoID")
                     MyItem.ItemName = r("ItemName")

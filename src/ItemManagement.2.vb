@@ -169,13 +169,13 @@ Partial Public Class ItemManagement
     End Sub
 
     Private Sub PopulateContains()
-        DLLObjects.Prompts.PopulateCombo(cmbItemSubGroup, MType.ItemSubGroup, Nothing, False, False)
-        DLLObjects.Prompts.PopulateCombo(cmbCounter, MType.PreparationCounter, Nothing, False, False)
-        DLLObjects.Prompts.PopulateCombo(cmbItemGroupID, MType.ItemGroup, Nothing, False, False)
-        DLLObjects.Prompts.PopulateCombo(cmbItemCategory, MType.ItemCategory, Nothing, False, False)
+        DLLObjects.Prompts.PopulateCombo(cmbItemSubGroup, PromptSeparator.ITEM_CLUB_GROUP, Nothing, False, False)
+        DLLObjects.Prompts.PopulateCombo(cmbCounter, PromptSeparator.COUNTER_ID, Nothing, False, False)
+        DLLObjects.Prompts.PopulateCombo(cmbItemGroupID, PromptSeparator.ITEM_GROUP, Nothing, False, False)
+        DLLObjects.Prompts.PopulateCombo(cmbItemCategory, PromptSeparator.ITEM_CATEGORY, Nothing, False, False)
         DLLObjects.Prompts.PopulateCombo(cmbSubItem, 2005L, Nothing, False, False)
 
-        DLLObjects.Prompts.PopulateCombo(cmbItemType, MType.ItemType, Nothing, False, False)
+        DLLObjects.Prompts.PopulateCombo(cmbItemType, PromptSeparator.ITEM_TYPE, Nothing, False, False)
 
         objBuffer.PopulateContains(cmbPriceListTitle, objBuffer.GetPriceLists, "PriceListTitle", "PriceListTitleID")
         objBuffer.PopulateContains(cmbInvoiceGroup, objBuffer.GetInvoiceGroups, "InvoiceGroupTitle", "InvoiceGroupID")

@@ -147,7 +147,7 @@ Public Class LocalSettings
             'Get the data from db
             Dim Sql As String = "SELECT TOP 1 * FROM tblSettingsL WHERE SettingLAutoID = '" + Replace(KeyAutoID, "'", "''") + "' AND IsDeleted=0"
             Dim _Reader As SqlDataReader
-            _Reader = DB.get_LoadDataReader(Sql)
+            _Reader = DB.LoadDataReader(Sql)
             If _Reader.Read Then
                 'Set values from db
                 SetValues(_Reader)

@@ -11,15 +11,15 @@ Public Class MyReports
             Dim strSql As String = Nothing
             Dim FromDate As Date
             Select Case PurchasePriceType
-                Case AppEnums.PURCHASE_PRICE.LAST_15_DAYS_AVERAGE
+                Case AppEnums.PURCHASE_PRICE.FIFTEEN_DAYS_AVG_PURCHASE_PRICE
                     FromDate = ToDate.AddDays(-15)
-                Case AppEnums.PURCHASE_PRICE.LAST_MONTH_AVERAGE
+                Case AppEnums.PURCHASE_PRICE.MONTHLY_AVG_PURCHASE_PRICE
                     FromDate = ToDate.AddMonths(-1)
-                Case AppEnums.PURCHASE_PRICE.LAST_3_MONTH_AVERAGE
+                Case AppEnums.PURCHASE_PRICE.QUATERLY_AVG_PURCHASE_PRICE
                     FromDate = ToDate.AddMonths(-3)
-                Case AppEnums.PURCHASE_PRICE.LAST_6_MONTH_AVERAGE
+                Case AppEnums.PURCHASE_PRICE.HALF_YEARLY_AVG_PURCHASE_PRICE
                     FromDate = ToDate.AddMonths(-6)
-                Case AppEnums.PURCHASE_PRICE.LAST_YEAR_AVERAGE
+                Case AppEnums.PURCHASE_PRICE.YEARLY_AVG_PURCHASE_PRICE
                     FromDate = ToDate.AddYears(-1)
             End Select
 

@@ -97,8 +97,8 @@ Partial Public Class frmPurchase
                 ' Labels and _ApplicableTaxAmount change only when the dialog returns rows.
                 ' Otherwise the previous values stay.
                 If dtTaxD.Rows.Count > 0 Then
-                    lblVATAmount.Text = Format(dtTaxD.Compute("SUM(TaxAmount)", "TaxGroupID" & "=" & AppEnums.TAXGROUP.VAT & ""), "0.00")
-                    lblServiceTaxAmount.Text = Format(dtTaxD.Compute("SUM(TaxAmount)", "TaxGroupID" & "=" & AppEnums.TAXGROUP.SERVICETAX & ""), "0.00")
+                    lblVATAmount.Text = Format(dtTaxD.Compute("SUM(TaxAmount)", "TaxGroupID" & "=" & AppEnums.TAX_GROUP.VAT & ""), "0.00")
+                    lblServiceTaxAmount.Text = Format(dtTaxD.Compute("SUM(TaxAmount)", "TaxGroupID" & "=" & AppEnums.TAX_GROUP.ST & ""), "0.00")
                     _ApplicableTaxAmount = dtTaxD.Compute("SUM(TaxAmount)", "")
                 End If
                 CalculateTotalNetAmount()

@@ -65,7 +65,7 @@ Partial Public Class frmPurchase
     Friend WithEvents lblAdjust As System.Windows.Forms.Label
 
 #Region "Variables and Methods"
-    Dim _Purchase As RalbeVelD20.MyTables30
+    Dim _Purchase As LiveLineD20.MyTables30
     ''' <summary>
     ''' Dim at class level declares a private field, so this and the fields below are visible only
     ''' inside this form.

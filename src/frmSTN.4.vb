@@ -401,7 +401,7 @@ Partial Public Class frmSTN
             End If
             DR.Close()
             SetDataToControls(_STNNumber, lblStocktransferNote.Tag)
-            txtSearch.BackColor = MySkin.TextNarrationColor
+            txtSearch.BackColor = DLLObjects.Skin.MySkin.TextNarrationColor
         Catch ex As Exception
             ShowError(Err)
         End Try

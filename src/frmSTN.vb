@@ -7,7 +7,7 @@ Partial Public Class frmSTN
 
     Friend WithEvents pnlSearch As System.Windows.Forms.Panel
 
-    Private _STN As RalbeVelD20.MyTables30
+    Private _STN As LiveLineD20.MyTables30
     Private _DestinationLocation As LocationR
     ''' <summary>
     ''' Holds Nothing, not an empty string, until a detail ID is stored.

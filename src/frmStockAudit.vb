@@ -261,7 +261,7 @@ Public Class frmStockAudit
             _MySQL = LoadQuery.GetQuery(LiveLineD20.DLLObjects.QuerySelect.clsItemList)
             _MySQL = _MySQL.Replace("varDepartmentAutoID", _Location.LocationAutoID)
             _MySQL = _MySQL.Replace("varToDate", Format(_AuditDateTime, "dd MMM yyyy"))
-            _MySQL = _MySQL.Replace("varYearID", GetYearID(ApplicationEssential.MyTodaysDate, 4))
+            _MySQL = _MySQL.Replace("varYearID", LiveLineD20.LiveLine20Functions.GetYearID(ApplicationEssential.MyTodaysDate, 4))
             dtClosingStock = DB.ExecuteQuery(_MySQL, True)
 
             Dim ItemDataTable As DataTable = New DataTable

@@ -1,6 +1,8 @@
 Imports LiveLineD20
 
 Public Class BuildTests
+    Inherits ProgramTest
+
     <Fact>
     Public Sub YearIdStartsInApril()
         Assert.Equal("20232024", DefaultModule.GetYearID(#3/31/2024#))

@@ -13,12 +13,16 @@ Public Module TestSupport
         _Answers.Enqueue(Handler)
     End Sub
 
+    ''' <summary>Starts answering on the test's own thread, and points the program at the SqlServer setting of the tests' App.config.</summary>
     Public Sub Start()
-        If _Timer Is Nothing Then
-            _Timer = New Timer With {.Interval = 50}
-            AddHandler _Timer.Tick, AddressOf Tick
-        End If
+        If _Timer IsNot Nothing Then _Timer.Dispose()
+        _Timer = New Timer With {.Interval = 50}
+        AddHandler _Timer.Tick, AddressOf Tick
         _Timer.Start()
+        If LiveLineD20.DLLObjects.DB.ConnectionString Is Nothing Then
+            Dim config = Configuration.ConfigurationManager.OpenExeConfiguration(GetType(TestSupport).Assembly.Location)
+            LiveLineD20.DLLObjects.DB.ConnectionString = config.AppSettings.Settings("SqlServer").Value
+        End If
     End Sub
 
     Public Sub Reset()
@@ -46,7 +50,29 @@ Public Module TestSupport
         b.PerformClick()
     End Sub
 
+    ''' <summary>Runs a statement for the test's own data, with @p0, @p1… as parameters.</summary>
+    Public Sub Sql(Statement As String, ParamArray Values() As Object)
+        Using cn As New SqlClient.SqlConnection(LiveLineD20.DLLObjects.DB.ConnectionString), cmd As New SqlClient.SqlCommand(Statement, cn)
+            For i As Integer = 0 To Values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, Values(i))
+            Next
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Public Function NewID() As String
+        Return Guid.NewGuid.ToString
+    End Function
+
     Public Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 End Module
+
+''' <summary>Base of the test classes: every test starts with its dialogs answered and the program pointed at the database.</summary>
+Public MustInherit Class ProgramTest
+    Protected Sub New()
+        TestSupport.Reset()
+    End Sub
+End Class

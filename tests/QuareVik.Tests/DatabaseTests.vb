@@ -15,7 +15,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub ClosingBalanceIsOpeningPlusPurchasesPlusTransfersInLessOut()
         Dim store As String = NewID(), other As String = NewID(), item As String = NewID(), today As Date = Date.Today
-        Sql("INSERT INTO tblStockLevel (StockLevelAutoID, ItemMAutoID, SubItemID, DepartmentAutoID, OpeningBalance, YearID) VALUES (@p0, @p1, 2, @p2, 10, @p3)",
+        Sql("INSERT INTO tblStockLevel (StockLevelAutoID, ItemMAutoID, SubItemID, DepartmentAutoID, OpeningBalance, YearID, IsAvailable) VALUES (@p0, @p1, 2, @p2, 10, @p3, 1)",
             NewID(), item, store, LiveLine20Functions.GetYearID(ApplicationEssential.MyTodaysDate, 4))
         Dim purchase As String = NewID()
         Sql("INSERT INTO tblPurchaseM (PurchaseMAutoID, PurchaseNumber, PurchaseDate, StoreAutoID) VALUES (@p0, 1, @p1, @p2)", purchase, today, store)
@@ -25,7 +25,7 @@ Public Class DatabaseTests
             Sql("INSERT INTO tblStockTransactionM (StockTransactionMAutoID, TransactionDateTime, SourceAutoID, DestinationAutoID) VALUES (@p0, @p1, @p2, @p3)", stn, today, move.Source, move.Destination)
             Sql("INSERT INTO tblStockTransactionD (StockTransactionDAutoID, StockTransactionMAutoID, ItemMAutoID, SubItemID, TransactionQuantity) VALUES (@p0, @p1, @p2, 2, @p3)", NewID(), stn, item, move.Quantity)
         Next
-        Dim balance As DataTable = New StoredProcedureClass().GetItemsClosingBalance(today, store, item, 2)
+        Dim balance As DataTable = New StoredProcedureClass().GetItemsClosingBalance(today.AddDays(1), store, item, 2)
         Assert.Equal(16.0, CDbl(balance.Rows.Cast(Of DataRow).Single()("ClosingBalance")))
     End Sub
 

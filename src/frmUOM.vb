@@ -185,7 +185,7 @@ Public Class frmUOM
                     If row.Cells("colUOMTitle").Value.ToString = Me.objUOM.UOMTitle Then
                         dgvSearchResult.CurrentCell = row.Cells("colUOMTitle")
                         dgvSearchResult.CurrentRow.Selected = True
-                        Exit Sub
+                        Exit For
                     End If
                 Next
             End If

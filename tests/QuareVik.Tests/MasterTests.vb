@@ -34,6 +34,8 @@ Public Class MasterTests
             Assert.Equal(12.5, CDbl(unit("ConversionRatio")))
             Assert.True(CBool(unit("IsAvailable")))
             Dim id As Integer = CInt(unit("UOMID"))
+            ' The list is rebound after the save, the new unit reselected and the caption counts every row.
+            Assert.Equal("Title [" & f.dgvSearchResult.RowCount & "]", f.lbldgvTitle.Text)
             Assert.Equal("Yes", SelectRow(f.dgvSearchResult, "colUOMID", id).Cells("colAvailable").Value)
             Try
                 Sql("INSERT INTO tblPurchaseD (PurchaseDAutoID, PurchaseMAutoID, ItemMAutoID, SubItemID, ApplicableUOMID) VALUES (@p0, @p1, @p1, 0, @p2)", line, NewID(), id)

@@ -78,9 +78,9 @@ Namespace LiveLineD20
             Return CInt(ExecuteScalar(sql))
         End Function
 
-        ''' <summary>True when another row (key not KeyValue) already holds Value in FieldName.</summary>
+        ''' <summary>True when another live row (key not KeyValue, not soft-deleted) already holds Value in FieldName.</summary>
         Public Function CheckUnique(TableName As String, KeyField As String, KeyValue As Object, FieldName As String, Value As String, Optional Condition As String = Nothing) As Boolean
-            Dim sql As String = "SELECT COUNT(*) FROM " & TableName & " WHERE " & FieldName & "=@p0 AND " & KeyField & "<>@p1"
+            Dim sql As String = "SELECT COUNT(*) FROM " & TableName & " WHERE " & FieldName & "=@p0 AND " & KeyField & "<>@p1 AND IsDeleted=0"
             If Not String.IsNullOrEmpty(Condition) Then sql &= " AND " & Condition
             Return CInt(ExecuteScalar(sql, Value, If(KeyValue Is Nothing, "", KeyValue.ToString))) > 0
         End Function

@@ -3,7 +3,7 @@
 # 127.0.0.1:55432 and the TDS stand-in (stubs/SqlServer) on 127.0.0.1:14330, which answers the
 # program's SqlClient and hands the work to PostgreSQL. A new database gets src/Database/Schema.sql
 # and Seed.sql, loaded through the stand-in's translator.
-# Usage: stubs/sqlserver.sh [start|stop]
+# Usage: stubs/sqlserver.sh [start|stop]   (QUAREVIK_DB=<name> makes and loads that database instead of QuareVik)
 set -e
 HERE=$(cd "$(dirname "$0")" && pwd)
 ROOT=$(dirname "$HERE")
@@ -11,7 +11,7 @@ PGBIN=/usr/lib/postgresql/15/bin
 DATA=/var/lib/postgresql/quarevik
 PGPORT=55432
 PORT=14330
-DB=QuareVik
+DB=${QUAREVIK_DB:-QuareVik}
 PID=/tmp/quarevik-sqlserver.pid
 LOG=/tmp/quarevik-sqlserver.log
 DLL=$HERE/SqlServer/bin/Release/net10.0/SqlServer.dll

@@ -197,6 +197,7 @@ Partial Public Class frmPurchase
             lblShowTotalNetAmount.Text = "0.00"
             lblVATAmount.Text = "0.00"
             lblServiceTaxAmount.Text = "0.00"
+            _ApplicableTaxAmount = 0
             ' Round-tripping through a "dd MMM yyyy" string keeps only the date part, so a clock
             ' time such as 14:30 becomes midnight. The closing-balance cutoff later uses this
             ' date.

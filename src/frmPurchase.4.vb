@@ -280,6 +280,7 @@ Partial Public Class frmPurchase
                 txtDueDays.Text = Val(drPurchaseM("DueDays").ToString)
                 lblVATAmount.Text = Format(Val(drPurchaseM("VATAmount").ToString), "0.00")
                 lblServiceTaxAmount.Text = Format(Val(drPurchaseM("ServiceTaxAmount").ToString), "0.00")
+                _ApplicableTaxAmount = Val(drPurchaseM("ApplicableTaxes").ToString)
                 txtServiceCharge.Text = Val(drPurchaseM("ServiceChargeAmount").ToString)
                 txtTotalDiscountAmount.Text = Val(drPurchaseM("DiscountAmount").ToString)
                 txtShippingAmount.Text = Val(drPurchaseM("ShippingAmount").ToString)

@@ -86,6 +86,10 @@ Partial Public Class frmPurchase
                 objTax.SetPurchaseDetails = _Purchase.BindView("tblPurchaseT", "TaxID", 0).ToTable
                 objTax.ShowDialog()
                 Dim dtTaxD As DataTable = objTax.GetTaxDetails
+                ' Taxes removed in the dialog leave the purchase too.
+                For Each drOld As DataRow In _Purchase.BindView("tblPurchaseT", "TaxID", 0).ToTable.Rows
+                    If dtTaxD.Select("PurchaseTAutoID='" & drOld("PurchaseTAutoID").ToString & "'").Length = 0 Then _Purchase.DeleteRow("tblPurchaseT", drOld("PurchaseTAutoID"))
+                Next
                 For Each dr As DataRow In dtTaxD.Rows
                     Dim drTaxD As DataRow = _Purchase.FindRow("tblPurchaseT", "PurchaseTAutoID" & "='" & dr("PurchaseTAutoID").ToString() & "'", True)
                     drTaxD("PurchaseMAutoID") = _Purchase.KeyValue
@@ -94,13 +98,11 @@ Partial Public Class frmPurchase
                     drTaxD("TaxAmount") = Val(dr("TaxAmount").ToString())
                     _Purchase.UpdateRow("tblPurchaseT", drTaxD, False)
                 Next
-                ' Labels and _ApplicableTaxAmount change only when the dialog returns rows.
-                ' Otherwise the previous values stay.
-                If dtTaxD.Rows.Count > 0 Then
-                    lblVATAmount.Text = Format(dtTaxD.Compute("SUM(TaxAmount)", "TaxGroupID" & "=" & AppEnums.TAX_GROUP.VAT & ""), "0.00")
-                    lblServiceTaxAmount.Text = Format(dtTaxD.Compute("SUM(TaxAmount)", "TaxGroupID" & "=" & AppEnums.TAX_GROUP.ST & ""), "0.00")
-                    _ApplicableTaxAmount = dtTaxD.Compute("SUM(TaxAmount)", "")
-                End If
+                ' Labels and _ApplicableTaxAmount follow the taxes the dialog returns; a group with
+                ' no tax, or no taxes at all, shows 0.00.
+                lblVATAmount.Text = Format(Val(dtTaxD.Compute("SUM(TaxAmount)", "TaxGroupID" & "=" & AppEnums.TAX_GROUP.VAT & "").ToString), "0.00")
+                lblServiceTaxAmount.Text = Format(Val(dtTaxD.Compute("SUM(TaxAmount)", "TaxGroupID" & "=" & AppEnums.TAX_GROUP.ST & "").ToString), "0.00")
+                _ApplicableTaxAmount = Val(dtTaxD.Compute("SUM(TaxAmount)", "").ToString)
                 CalculateTotalNetAmount()
             End If
         Catch ex As Exception
@@ -219,8 +221,8 @@ Partial Public Class frmPurchase
         Try
             dt = _Purchase.BindView("tblPurchaseD", "ItemName", 0).ToTable
             TotalNetAmount = 0.0
-            ' With no lines the sum is DBNull, and Val turns it into 0.
-            TotalNetAmount += Val(dt.Compute("SUM(NetAmount)", "").ToString())
+            ' With no lines the sum is DBNull, and Val turns it into 0. The taxes of frmTax come on top.
+            TotalNetAmount += Val(dt.Compute("SUM(NetAmount)", "").ToString()) + _ApplicableTaxAmount
             If txtServiceCharge.Enabled = True Then
                 TotalNetAmount += Val(txtServiceCharge.Text.Trim.ToString()) + Val(txtAdjustmentAmount.Text.ToString()) + Val(txtShippingAmount.Text.ToString()) - Val(txtTotalDiscountAmount.Text.ToString())
             Else

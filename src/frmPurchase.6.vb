@@ -33,6 +33,9 @@ Partial Public Class frmPurchase
 
                 lblItemName.Text = .Item("ItemName").ToString
                 lblItemName.Tag = ItemData(0)("ItemAutoID").ToString
+                ' The item's stock and last purchase are shown first, so the line's own unit and
+                ' price below are what stays in the fields.
+                SetLastPurchaseItemInformation()
 
                 lblItemUnit.Tag = .Item("PurchaseItemUnitID")
                 ' When no active unit matches, the label keeps its earlier text rather than being
@@ -62,9 +65,6 @@ Partial Public Class frmPurchase
                 txtSearchItem.Focus()
 
             End With
-            ' This runs after the fields are filled, so it sees the chosen item in
-            ' lblItemName.Tag.
-            SetLastPurchaseItemInformation()
 
         Catch ex As Exception
             ShowError(Err)

@@ -279,10 +279,9 @@ Namespace LiveLineD20
                         "ISNULL(tblPurchaseD.ItemSubGroupID,0) AS ItemSubGroupID, tblPurchaseD.SubItemID, tblPurchaseD.ItemName, " &
                         "ISNULL(tblPurchaseD.ApplicableQuantity,0) AS ApplicableQuantity, CONVERT(FLOAT,0) AS ClosingBalance, CONVERT(VARCHAR(1),'0') AS CheckedItems " &
                         "FROM tblPurchaseD WHERE tblPurchaseD.IsDeleted=0 AND tblPurchaseD.PurchaseMAutoID='varPurchaseMAutoID' ORDER BY tblPurchaseD.ItemName"
-                Case 184 ' GET_MAXIMUM_ITEM_PURCHASE_DATE
-                    Return PurchaseDate("DESC", False)
-                Case 185 ' GET_MINIMUM_PURCHASE_DATE
-                    Return PurchaseDate("ASC", False)
+                Case 184, 185 ' GET_MAXIMUM_ITEM_PURCHASE_DATE / GET_MINIMUM_PURCHASE_DATE: frmAutoSTN reads both as the item's last stock take up to the date (NULL when never audited).
+                    Return "SELECT MAX(LastAuditDate) AS PurchaseDate FROM tblStockLevel WHERE ItemMAutoID='varItemMAutoID' AND SubItemID=varSubItemID " &
+                        "AND LastAuditDate>'01 Jan 1800' AND LastAuditDate<='varPurchaseDate'"
                 Case 186 ' GET_ITEM_MAXIMUM_TRANSACTION_DATE: the item's latest transfer up to the date (NULL when none).
                     Return "SELECT MAX(tblStockTransactionM.TransactionDateTime) AS TransactionDateTime FROM tblStockTransactionD " &
                         "INNER JOIN tblStockTransactionM ON tblStockTransactionM.StockTransactionMAutoID=tblStockTransactionD.StockTransactionMAutoID " &

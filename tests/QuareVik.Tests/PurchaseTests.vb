@@ -38,13 +38,7 @@ Public Class PurchaseTests
             ChooseSupplier(f)
             AddLine(f, rice, 10, 25)
             AddLine(f, oil, 4, 12.5)
-            TestSupport.Answer(Sub(d)
-                                   Dim tax = CType(d, frmTax)
-                                   tax.cmbTaxTypeID.SelectedValue = _TaxID
-                                   tax.txtAmount.Text = "15"
-                                   tax.cmdSaveTax.PerformClick()
-                                   tax.Close()
-                               End Sub)
+            TestSupport.Answer(Sub(d) AddTax(CType(d, frmTax), _TaxID, 15))
             Click(f.lblVATAmount)
             Click(f.lblUpdate)
             NoErrors()
@@ -66,6 +60,37 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub ATaxRemovedInTheTaxDialogLeavesThePurchaseAndItsVoucherIsReposted()
+        Dim rice As String = NewItem("Rice")
+        Dim serviceTax As Integer = _TaxID + 1
+        Sql("INSERT INTO ST_Tax (TaxAutoID, TaxID, TaxGroupID, TaxTitle, TaxValue) VALUES (@p0, @p1, 2, @p2, 5)", NewID(), serviceTax, "ST " & serviceTax)
+        Using f As New frmPurchase
+            f.Show()
+            ChooseSupplier(f)
+            AddLine(f, rice, 10, 25)
+            TestSupport.Answer(Sub(d) AddTax(CType(d, frmTax), _TaxID, 15))
+            Click(f.lblVATAmount)
+            Click(f.lblUpdate)
+            TestSupport.Answer(Sub(d)
+                                   Dim tax = CType(d, frmTax)
+                                   tax.dgvSearchResult.CurrentCell = tax.dgvSearchResult.Rows(0).Cells("colTaxTitle")
+                                   tax.tsmRemove.PerformClick()
+                                   AddTax(tax, serviceTax, 10)
+                               End Sub)
+            Click(f.lblServiceTaxAmount)
+            Assert.Equal("0.00", f.lblVATAmount.Text)
+            Assert.Equal("10.00", f.lblServiceTaxAmount.Text)
+            Click(f.lblUpdate)
+            NoErrors()
+        End Using
+        Dim m As DataRow = Rows("SELECT * FROM tblPurchaseM WHERE StoreAutoID=@p0", _Store).Single
+        Assert.Equal(260.0, CDbl(m("TotalNetAmount")))
+        Dim t As DataRow = Rows("SELECT * FROM tblPurchaseT WHERE PurchaseMAutoID=@p0 AND IsDeleted=0", m("PurchaseMAutoID")).Single
+        Assert.Equal(serviceTax, CInt(t("TaxID")))
+        Assert.Equal(260.0, CDbl(Rows("SELECT Amount FROM tblVouchers WHERE ContactManagerAutoID=@p0 AND IsDeleted=0", _Supplier).Single()(0)))
+    End Sub
+
+    <Fact>
     Public Sub AChallanPostsNoVoucherAndTheInvoiceBillsItsOpenItemsWithoutCountingThemAgain()
         Dim rice As String = NewItem("Rice")
         Using f As New frmPurchase
@@ -83,8 +108,7 @@ Public Class PurchaseTests
             f.txtSearchItem.Text = "Rice " & rice
             Click(f.lblItemName)
             Assert.Equal("10", f.txtPurchaseQuantity.Text)
-            f.txtPurchasePrice.Text = "20"
-            f.cmdSaveDetails.PerformClick()
+            AddLine(f, Nothing, 10, 20)
             Click(f.lblUpdate)
             NoErrors()
         End Using
@@ -140,6 +164,7 @@ Public Class PurchaseTests
                 If r.Cells("colItemMAutoID").Value.ToString = rice Then r.Cells("colApplicableQuantity").Value = 6
             Next
             Click(s.lblUpdate)
+            Assert.Equal("", s.lblStatus.Text)
             NoErrors()
         End Using
         Dim m As DataRow = Rows("SELECT * FROM tblStockTransactionM WHERE SourceAutoID=@p0", _Store).Single
@@ -176,9 +201,12 @@ Public Class PurchaseTests
         Assert.Equal(Title, f.lblReferenceType.Text)
     End Sub
 
+    ''' <summary>Picks the item (unless Item is Nothing: already picked) and its unit, types quantity and price, and adds the line.</summary>
     Private Sub AddLine(f As frmPurchase, Item As String, Quantity As Double, Price As Double)
-        f.txtSearchItem.Text = Item
-        Click(f.lblItemName)
+        If Item IsNot Nothing Then
+            f.txtSearchItem.Text = Item
+            Click(f.lblItemName)
+        End If
         If CInt(f.lblItemUnit.Tag) = -1 Then
             TestSupport.Answer(Sub(c) Pick(c, _Unit))
             Click(f.lblItemUnit)
@@ -188,6 +216,14 @@ Public Class PurchaseTests
         If f.txtPurchasePrice.Enabled Then f.txtPurchasePrice.Text = Price.ToString
         f.cmdSaveDetails.PerformClick()
         Assert.Null(f.lblItemName.Tag)
+    End Sub
+
+    ''' <summary>Adds a tax line in the tax dialog and closes it.</summary>
+    Private Shared Sub AddTax(Dialog As frmTax, TaxID As Integer, Amount As Double)
+        Dialog.cmbTaxTypeID.SelectedValue = TaxID
+        Dialog.txtAmount.Text = Amount.ToString
+        Dialog.cmdSaveTax.PerformClick()
+        Dialog.Close()
     End Sub
 
     Private Function Balance(Item As String, Optional Location As String = Nothing) As Double

@@ -32,7 +32,7 @@ Public Module TestSupport
     End Sub
 
     Private Sub Tick(sender As Object, e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
             If Not f.Modal OrElse Not f.Visible Then Continue For
             Shown.Add(f.Text & ": " & String.Join(" ", AllTexts(f)))
             If _Answers.Count > 0 Then _Answers.Dequeue()(f) Else f.Close()

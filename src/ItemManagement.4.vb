@@ -128,18 +128,18 @@ Partial Public Class ItemManagement
 
 #Region "Table Operations"
 
-    Private Sub ContaintClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSearchResult.CellContentDoubleClick
+    Private Sub ContaintClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSearchResult.CellDoubleClick
         Try
             lblStatus.Text = Nothing
 
             ' Stops here on an empty grid, because the code below needs CurrentRow.
             If Me.dgvSearchResult.RowCount = 0 Then Exit Sub
-            ' These are column positions in dgvSearchResult. Moving a column in the designer
-            ' changes which action a double-click runs.
+            ' These are column positions in dgvSearchResult (2 = colItemName, 3 = colLocation).
+            ' Moving a column in the designer changes which action a double-click runs.
             Select Case e.ColumnIndex
                 Case 2 'EDIT ITEM
                     SetDataToControls()
-                Case 4 'LOCATIONS
+                Case 3 'LOCATIONS
 
                     Dim ItemAutoID As String = Me.dgvSearchResult.Item("colItemAutoID", Me.dgvSearchResult.CurrentRow.Index).Value.ToString
                     Dim ItemName As String = Me.dgvSearchResult.Item("colItemName", Me.dgvSearchResult.CurrentRow.Index).Value.ToString
@@ -244,7 +244,7 @@ Partial Public Class ItemManagement
     End Sub
 
     Private Sub ChangeItemPrice(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
-    Handles dgvSubItemDetails.CellContentDoubleClick
+    Handles dgvSubItemDetails.CellDoubleClick
         Try
             ' Stops here on an empty grid, because the code below needs CurrentRow.
             If Me.dgvSubItemDetails.Rows.Count = 0 Then Exit Sub
@@ -258,9 +258,9 @@ Partial Public Class ItemManagement
             Dim SubItemPrice As Double = Val(Me.dgvSubItemDetails.Item("colAmount", Me.dgvSubItemDetails.CurrentRow.Index).Value.ToString)
 
             Select Case e.ColumnIndex
-                ' Column 7 is matched by position, so reordering dgvSubItemDetails columns changes
-                ' which cell opens the price prompt.
-                Case 7
+                ' Column 3 (colAmount) is matched by position, so reordering dgvSubItemDetails
+                ' columns changes which cell opens the price prompt.
+                Case 3
                     Dim ItemRow As DataRow = _ItemManagement.GetRow("tblItemM", _ItemManagement.KeyValue)
                     ' A price change goes ahead only when the item row held by _ItemManagement has
                     ' a name.

@@ -168,9 +168,9 @@ Public Class ManagePriceList
             ' therefore spans the whole day, and its date part differs from the start time's date
             ' part.
             Me.dtpEndTime.Value = Today.Date.AddMinutes(-1)
-            Me.dtpActivationDate.Text = Today.Date
+            Me.dtpActivationDate.Value = Today.Date
             ' The default expiry is ten years after the activation date.
-            Me.dtpExpiryDate.Text = Me.dtpActivationDate.Value.AddYears(10)
+            Me.dtpExpiryDate.Value = Me.dtpActivationDate.Value.AddYears(10)
             'Put Focus On txtPriceListTitle
             Me.txtPriceListTitle.Focus()
         Catch ex As System.Exception
@@ -318,10 +318,10 @@ Public Class ManagePriceList
             Me.chkFriday.Checked = CType(strWeedDay.Substring(5, 1), Boolean)
             Me.chkSaturday.Checked = CType(strWeedDay.Substring(6, 1), Boolean)
 
-            ' Dates are set through Text, matching the string form in which the object holds them.
+            ' Dates are set through Value; the pickers show them in their custom format.
             Me.txtPriceListTitle.Text = Me.objPriceList.PriceListTitle
-            Me.dtpActivationDate.Text = Me.objPriceList.ActivationDate
-            Me.dtpExpiryDate.Text = Me.objPriceList.ExpiryDate
+            Me.dtpActivationDate.Value = Me.objPriceList.ActivationDate
+            Me.dtpExpiryDate.Value = Me.objPriceList.ExpiryDate
             Me.dtpStartTime.Value = Me.objPriceList.StartTime
             Me.dtpEndTime.Value = Me.objPriceList.EndTime
             Me.chkIsForce.Checked = Me.objPriceList.IsForce

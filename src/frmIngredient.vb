@@ -260,7 +260,7 @@ Public Class frmIngredient
             If FoodCost = 0 Then
                 lblMarginValue.Text = "-"
             Else
-                _Margin = CalculateMargin(Val(txtFoodCost.Text), Val(lblSaleValue.Text))
+                _Margin = CalculateMargin(FoodCost, Val(lblSaleValue.Text))
                 lblMarginValue.Text = _Margin.ToString & "%"
             End If
             Dim RowsItem As DataRow = GetItemRow(lblSearchItem.Tag)
@@ -322,8 +322,9 @@ Public Class frmIngredient
             txtIngredientQuantity.Text = _IngredientSetup.IngredientQuantity
             lblUnit.Text = _UOM.Select("UOMID='" & _IngredientSetup.UOMID & "'")(0)("UOMTitle").ToString
             lblUnit.Tag = _IngredientSetup.UOMID
-            ' lblPrice shows the stored line total, not the per-unit price.
+            ' lblPrice shows the stored line total; the per-unit price is that total over the quantity.
             lblPrice.Text = _IngredientSetup.UnitPrice
+            lblOriginalPrice.Text = _IngredientSetup.UnitPrice / _IngredientSetup.IngredientQuantity
             txtSearchIngredients.Focus()
         Catch ex As Exception
             ShowError(Err)
@@ -466,12 +467,13 @@ Public Class frmIngredient
             ' Single quotes are doubled so the search text cannot break the DataTable filter
             ' expression.
             Dim RowsItems() As DataRow = _Items.Select("ItemName LIKE '%" & txtSearch.Text.Trim().Replace("'", "''") & "%'")
-            ' A single match is selected directly. This path neither clears the entry controls nor
-            ' loads the grid; only the picker path below does.
+            ' A single match is selected directly and its grid loaded. This path does not clear the
+            ' entry controls; only the picker path below does.
             If RowsItems.Length = 1 Then
                 lblSearchItem.Tag = RowsItems(0)("ItemAutoID").ToString
                 lblSearchItem.Text = RowsItems(0)("FullItemName").ToString
                 txtSearchIngredients.Focus()
+                BindIngredientGrid(RowsItems(0)("ItemMAutoID"), RowsItems(0)("SubItemID"))
             Else
                 MyItemInfo = SetItemInfo(False, _Items, txtSearch.Text.Trim())
                 If MyItemInfo.AutoID <> Nothing Then

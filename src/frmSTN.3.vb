@@ -71,7 +71,7 @@ Partial Public Class frmSTN
 
             dr("StockTransactionMAutoID") = _STN.KeyValue
             dr("ItemName") = lblItemName.Text
-            dr("ItemDAutoID") = lblItemName.Tag
+            dr("ItemDAutoID") = aItems(0)("ItemDAutoID")
             dr("TransactionQuantity") = Val(txtQuantity.Text.ToString)
             dr("ItemCategoryID") = Val(aItems(0)("ItemCategoryID").ToString)
             dr("ItemGroupID") = Val(aItems(0)("ItemGroupID").ToString)

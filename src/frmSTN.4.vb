@@ -145,6 +145,7 @@ Partial Public Class frmSTN
             If RowLocations.Length = 1 Then
                 lblDepartmentSearch.Text = RowLocations(0).Item("LocationTitle").ToString
                 lblDepartmentSearch.Tag = RowLocations(0).Item("LocationAutoID").ToString
+                _DestinationLocation = New LocationR(lblDepartmentSearch.Tag)
             Else
                 Dim DestinationID As String = SelectLocation(MyLocation.LocationAutoID)
                 _DestinationLocation = New LocationR(DestinationID)

@@ -15,16 +15,17 @@ Partial Public Class frmSTN
     ''' </summary>
     Private Sub SelectApplicableItemUnit(sender As Object, e As EventArgs) Handles lblItemUnit.Click
         Try
+            Dim ItemDAutoID As String = _Items.Select("ItemAutoID='" & lblItemName.Tag & "'").Select(Function(r) r("ItemDAutoID").ToString).FirstOrDefault
             ' Quotes in the key are doubled so it stays inside the SQL string literal.
-            Dim IsTrue As Boolean = DB.GetRowCount("tblPurchaseD", "IsDeleted=0 AND ItemDAutoID='" & Replace(CStr(lblItemName.Tag), "'", "''") & "'") > 0
+            Dim IsTrue As Boolean = DB.GetRowCount("tblPurchaseD", "IsDeleted=0 AND ItemDAutoID='" & Replace(ItemDAutoID, "'", "''") & "'") > 0
             If IsTrue Then Exit Sub
 
-            IsTrue = DB.GetRowCount("tblStockTransactionD", "IsDeleted=0 AND ItemDAutoID='" & Replace(CStr(lblItemName.Tag), "'", "''") & "'") > 0
+            IsTrue = DB.GetRowCount("tblStockTransactionD", "IsDeleted=0 AND ItemDAutoID='" & Replace(ItemDAutoID, "'", "''") & "'") > 0
             If IsTrue Then Exit Sub
 
             'Check in cart dgv
             Dim StockUpdate As Double
-            IsTrue = _STN.BindView("tblStockTransactionD", "ItemName", StockUpdate, "ItemDAutoID='" & lblItemName.Tag & "'").ToTable().Rows.Count > 0
+            IsTrue = _STN.BindView("tblStockTransactionD", "ItemName", StockUpdate, "ItemDAutoID='" & ItemDAutoID & "'").ToTable().Rows.Count > 0
             If IsTrue Then Exit Sub
 
             Dim UOMs As DataTable = DB.LoadDataTable("SELECT * FROM ST_UOM WHERE IsDeleted=0")
@@ -39,7 +40,7 @@ Partial Public Class frmSTN
 
                 ' The new unit is written to the item record at once, whether or not this transfer
                 ' is later saved.
-                DB.Execute("UPDATE tblItemD SET ApplicableUOMID=" & MyShowChoice.GetResults.ReturnValue & " WHERE ItemDAutoID='" & Replace(CStr(lblItemName.Tag), "'", "''") & "'")
+                DB.Execute("UPDATE tblItemD SET ApplicableUOMID=" & MyShowChoice.GetResults.ReturnValue & " WHERE ItemDAutoID='" & Replace(ItemDAutoID, "'", "''") & "'")
             End If
         Catch ex As Exception
             LiveLine20Functions.ShowError(Err)

@@ -168,8 +168,9 @@ Public Class frmSetting
             ' An empty tag also counts as no location chosen.
             If lblLocation.Tag = Nothing Then
                 DisplayStatusMessage("Select Location", lblStatus, System.Drawing.Color.Red, True)
-                SelectLocation("")
-                If MyLocation.LocationAutoID <> Nothing Then
+                lblLocation.Tag = SelectLocation("")
+                If lblLocation.Tag <> Nothing Then
+                    lblLocation.Text = _Location.Select("LocationAutoID='" & lblLocation.Tag & "'")(0)("LocationTitle").ToString
                     lblStatus.Text = Nothing
                 End If
                 Exit Sub
@@ -268,7 +269,7 @@ Public Class frmSetting
     Private Sub CloseForm(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblExit.Click
         ' Reloads objSetting from storage so unsaved edits are discarded; Escape closes without
         ' this reload.
-        objSetting = New Settings(LiveLineD20.DLLObjects.License.Info.KeyGUID)
+        objSetting = New Settings(LiveLineD20.DLLObjects.License.Info.LocalMACAddress)
         Me.Close()
     End Sub
 

@@ -408,7 +408,7 @@ Public Class frmStockAnalysis
                             ItemSelectedUnit = ItemSearchUnits(0)
                             ' Val of an empty or DBNull text gives 0. Math.Round uses banker's
                             ' rounding, so 2.125 becomes 2.12, not 2.13.
-                            .Item("OpeningBalance") = Math.Round(Val(ItemSelectedUnit.Item("OpeningBalance").ToString), 2)
+                            .Item("OpeningBalance") = Math.Round(Val(ItemSelectedUnit.Item("ClosingBalance").ToString), 2)
 
                         End If
 
@@ -484,7 +484,7 @@ Public Class frmStockAnalysis
 
                         If ItemSearchUnits.Length > 0 Then
                             ItemSelectedUnit = ItemSearchUnits(0)
-                            .Item("OpeningBalance") = Math.Round(Val(ItemSelectedUnit.Item("OpeningBalance").ToString), 2)
+                            .Item("OpeningBalance") = Math.Round(Val(ItemSelectedUnit.Item("ClosingBalance").ToString), 2)
 
                         End If
 
@@ -548,7 +548,7 @@ Public Class frmStockAnalysis
                 ItemMAutoID = Me.dgvStockAnalysis.Item("colItemMAutoID", Me.dgvStockAnalysis.CurrentRow.Index).Value.ToString
                 SubItemID = Val(Me.dgvStockAnalysis.Item("colSubItemID", Me.dgvStockAnalysis.CurrentRow.Index).Value)
                 Me.lblItemName.Text = Me.dgvStockAnalysis.Item("colItemName", Me.dgvStockAnalysis.CurrentRow.Index).Value.ToString
-                Me.lblItemName.Tag = ItemMAutoID
+                Me.lblItemName.Tag = DefaultModule.dtItems.Select("ItemMAutoID='" & ItemMAutoID & "' AND SubItemID=" & SubItemID)(0)("ItemAutoID")
                 Me.lblLocation.Text = "All Locations"
                 Me.lblLocation.Tag = Nothing
 
@@ -629,7 +629,7 @@ Public Class frmStockAnalysis
 
 
         Catch ex As Exception
-            Call ShowWait(objWaiting, True, "Please Wait ...")
+            Call ShowWait(objWaiting, False, "Please Wait ...")
             Call ShowError(Err())
         End Try
     End Sub

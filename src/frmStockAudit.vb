@@ -428,7 +428,7 @@ Public Class frmStockAudit
                             ' × unit price 2.40 gives 3.60. The valuation is 0 when no applicable
                             ' price is returned.
                             .Item("TransactionQuantity") = Math.Round(Val(row.Cells("colConsumption").Value), 3)
-                            Dim dtApplicablePrices As DataTable = _MyReports.GetItemApplicablePrice(_AuditDateTime, PURCHASE_PRICE.LAST_PURCHASE_PRICE, .Item("ItemDAutoID").ToString, -1)
+                            Dim dtApplicablePrices As DataTable = _MyReports.GetItemApplicablePrice(_AuditDateTime, PURCHASE_PRICE.LAST_PURCHASE_PRICE, .Item("ItemMAutoID").ToString, .Item("SubItemID"))
                             If dtApplicablePrices.Rows.Count > 0 Then
                                 .Item("TransactionValuation") = Math.Round(Val(.Item("TransactionQuantity").ToString) * Val(dtApplicablePrices.Rows(0).Item("ApplicableUnitPrice").ToString), 2)
                             Else
@@ -482,7 +482,7 @@ Public Class frmStockAudit
                             .Item("ItemSubGroupID") = Val(_ItemsTable(0)("ItemSubGroupID").ToString)
                             .Item("TransactionQuantity") = Math.Round(Val(row.Cells("colScrap").Value), 3)
 
-                            Dim dtApplicablePrices As DataTable = _MyReports.GetItemApplicablePrice(_AuditDateTime, PURCHASE_PRICE.LAST_PURCHASE_PRICE, .Item("ItemDAutoID").ToString, -1)
+                            Dim dtApplicablePrices As DataTable = _MyReports.GetItemApplicablePrice(_AuditDateTime, PURCHASE_PRICE.LAST_PURCHASE_PRICE, .Item("ItemMAutoID").ToString, .Item("SubItemID"))
                             If dtApplicablePrices.Rows.Count > 0 Then
                                 .Item("TransactionValuation") = Math.Round(Val(.Item("TransactionQuantity").ToString) * Val(dtApplicablePrices.Rows(0).Item("ApplicableUnitPrice").ToString), 2)
                             Else
@@ -531,7 +531,7 @@ Public Class frmStockAudit
                             .Item("ItemSubGroupID") = Val(_ItemsTable(0)("ItemSubGroupID").ToString)
                             .Item("TransactionQuantity") = Math.Round(Val(row.Cells("colSuspense").Value), 3)
 
-                            Dim dtApplicablePrices As DataTable = _MyReports.GetItemApplicablePrice(_AuditDateTime, PURCHASE_PRICE.LAST_PURCHASE_PRICE, .Item("ItemDAutoID").ToString, -1)
+                            Dim dtApplicablePrices As DataTable = _MyReports.GetItemApplicablePrice(_AuditDateTime, PURCHASE_PRICE.LAST_PURCHASE_PRICE, .Item("ItemMAutoID").ToString, .Item("SubItemID"))
                             If dtApplicablePrices.Rows.Count > 0 Then
                                 .Item("TransactionValuation") = Math.Round(Val(.Item("TransactionQuantity").ToString) * Val(dtApplicablePrices.Rows(0).Item("ApplicableUnitPrice").ToString), 2)
                             Else
@@ -579,7 +579,7 @@ Public Class frmStockAudit
             UpdateAccessLog(BatchAutoID, CurrentUser.UserInfoAutoID, CurrentUser.LoginInfo.AuthenticationSignature)
 
             ' Closing balances are recomputed only for the items just audited. After that,
-            ' last-transaction dates, usages and the grid are reloaded.
+            ' last-transaction dates, closing balances, usages and the grid are reloaded.
             For Each row As DataGridViewRow In dgvSearchResult.Rows
                 If row.Cells("colSuspense").Value > 0 Or row.Cells("colScrap").Value > 0 Or row.Cells("colConsumption").Value > 0 Then
                     _StoredProcedureClass.UpdateClosingBalance(_Location, row.Cells("colItemMAutoID").Value, row.Cells("colSubItemID").Value, _AuditDateTime)
@@ -587,6 +587,7 @@ Public Class frmStockAudit
             Next
 
             _StoredProcedureClass.LoadLastTransactionDates()
+            LoadClosingBalance()
             LoadItemsUsages()
             BindDataToGrid(_Location.LocationAutoID)
         Catch
@@ -670,8 +671,8 @@ Public Class frmStockAudit
                         DB.ExecuteQuery(_MySQL, True)
                     Next
                 Next
-                ' Only the first batch found for that day is marked deleted.
-                _MySQL = "SELECT DISTINCT BatchAutoID FROM tblStockAudit WHERE CONVERT(VARCHAR,StockAuditDate,106)='" & Format(_PreviousLastAudit, "dd MMM yyyy") & "' AND IsDeleted=0"
+                ' Only the first batch found for that day at this department is marked deleted.
+                _MySQL = "SELECT DISTINCT BatchAutoID FROM tblStockAudit WHERE CONVERT(VARCHAR,StockAuditDate,106)='" & Format(_PreviousLastAudit, "dd MMM yyyy") & "' AND IsDeleted=0 AND SourceAutoID='" & _Location.LocationAutoID & "'"
                 dr = DB.LoadDataReader(_MySQL)
                 Dim BatchAutoID As String = Nothing
                 If dr.Read Then BatchAutoID = dr("BatchAutoID")
@@ -680,6 +681,7 @@ Public Class frmStockAudit
                 DB.ExecuteQuery(_MySQL, True)
                 UpdateAccessLog(BatchAutoID, CurrentUser.UserInfoAutoID, CurrentUser.LoginInfo.AuthenticationSignature)
                 _StoredProcedureClass.LoadLastTransactionDates()
+                LoadClosingBalance()
                 LoadItemsUsages()
                 BindDataToGrid(_Location.LocationAutoID)
             End If

@@ -299,6 +299,7 @@ Public Class frmStockLevel
                     _StockLevel.LastUpdatedDate = Format(_MyTodaysDate, "dd MMM yyyy HH:mm")
                 End If
                 _StockLevel.Update()
+                .Cells("colStockLevelAutoID").Value = _StockLevel.StockLevelAutoID
             End With
         Catch ex As Exception
             LiveLine20Functions.ShowError(Err)

@@ -35,6 +35,12 @@ Public Class BomTests
             Assert.Equal({12.0, 70.0, 40.0}, {CDbl(cost("FoodCost")), CDbl(cost("Margin")), CDbl(cost("Amount"))})
             Assert.Equal(3, CInt(cost("ShelfLife")))
             Assert.True(CBool(cost("IsFavorite")))
+        End Using
+        Using f = OpenBom()
+            ' Picked again, the recipe shows its saved lines and costing.
+            PickItem(f, "Dish " & tag)
+            Assert.Equal(2, CType(Ctl(f, "dgvIngredients"), DataGridView).Rows.Count)
+            Assert.Equal({"13", "12", "70%"}, {Ctl(f, "lblBomCost").Text, Ctl(f, "txtFoodCost").Text, Ctl(f, "lblMarginValue").Text})
 
             ' Edit: the flour line, opened from the grid, becomes 3 at the same unit price.
             EditLine(f, "Flour " & tag, "3")
@@ -44,7 +50,7 @@ Public Class BomTests
             Assert.Equal("17", Ctl(f, "lblBomCost").Text)
 
             Dim costCsv As String = Export(f, "lblCostReports")
-            Assert.Contains("Dish " & tag & ",12,40", costCsv)
+            Assert.Contains("Dish " & tag & ",17,12,40,70", costCsv)
             Dim detailCsv As String = Export(f, "lblIngredientDetails")
             Assert.Contains("Flour " & tag, detailCsv)
             Assert.Contains("Oil " & tag, detailCsv)

@@ -86,7 +86,7 @@ Namespace LiveLineD20
             _Picker = New Picker(Me, Title, Table, {TitleField}, {TitleField}, SearchText)
             AddHandler _Picker.Chosen, Sub(row)
                                            _Results.ReturnType = MyReturnType.OK
-                                           _Results.ReturnValue = row(ValueField)
+                                           _Results.ReturnValue = Convert.ToString(row(ValueField))
                                            _Results.ReturnTitle = Convert.ToString(row(TitleField))
                                            Close()
                                        End Sub

@@ -562,6 +562,12 @@ Public Class frmStockAnalysis
                 Me.lblItemName.Text = "All Items"
                 Me.lblItemName.Tag = Nothing
 
+                ' The tables may hold one item's figures only (after an item search or a date
+                ' change in item mode), so they are reloaded for all items.
+                Call LoadOpeningBalance()
+                Call LoadClosingBalance()
+                Call LoadInwardQunatity()
+                Call LoadOutWardQuantity()
                 Call BindDataToGrid(Me.lblLocation.Tag)
 
             End If

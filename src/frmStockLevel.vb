@@ -214,12 +214,15 @@ Public Class frmStockLevel
                     ' in the grid have already been written by then.
                     If row.Cells("colBufferLevel").Value > row.Cells("colReorderLevel").Value Then
                         LiveLine20Functions.DisplayStatusMessage("Please Enter Correct Value of Buffer Level for " & row.Cells("colItemName").Value.ToString, lblStatus, Color.Red)
+                        LiveLine20Functions.ShowWait(objWaiting, False)
                         Exit Sub
                     ElseIf row.Cells("colReorderLevel").Value > row.Cells("colMinimumLevel").Value Then
                         LiveLine20Functions.DisplayStatusMessage("Please Enter Correct Value of Reorder Level for " & row.Cells("colItemName").Value.ToString, lblStatus, Color.Red)
+                        LiveLine20Functions.ShowWait(objWaiting, False)
                         Exit Sub
                     ElseIf row.Cells("colMinimumLevel").Value > row.Cells("colMaximumLevel").Value Then
                         LiveLine20Functions.DisplayStatusMessage("Please Enter Correct Value of Maximum Level for " & row.Cells("colItemName").Value.ToString, lblStatus, Color.Red)
+                        LiveLine20Functions.ShowWait(objWaiting, False)
                         Exit Sub
                     End If
 

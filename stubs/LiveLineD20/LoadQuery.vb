@@ -314,11 +314,11 @@ Namespace LiveLineD20
                         "FROM tblInvoice30 INNER JOIN tblSection ON tblInvoice30.SectionAutoID=tblSection.SectionAutoID " &
                         "AND tblInvoice30.IsDeleted=0 AND tblSection.IsDeleted=0 " &
                         "WHERE tblSection.LocationAutoID='varLocationAutoID' varCondition GROUP BY ItemAutoID, SubItemID"
-                Case DLLObjects.QuerySelect.clsItemList ' the location's stock items of the year, with the date of their last audit before varToDate.
+                Case DLLObjects.QuerySelect.clsItemList ' the location's stock items of the year, with the date of their last audit up to the end of the day varToDate.
                     Return "SELECT tblStockLevel.ItemMAutoID, tblStockLevel.SubItemID, ISNULL(" & FullName & ", tblStockLevel.ItemName) AS FullItemName, " &
                         "ISNULL((SELECT MAX(tblStockAudit.StockAuditDate) FROM tblStockAudit WHERE tblStockAudit.IsDeleted=0 " &
                         "AND tblStockAudit.SourceAutoID=tblStockLevel.DepartmentAutoID AND tblStockAudit.ItemMAutoID=tblStockLevel.ItemMAutoID " &
-                        "AND tblStockAudit.SubItemID=tblStockLevel.SubItemID AND tblStockAudit.StockAuditDate<'varToDate'), CONVERT(DATETIME,'01 Jan 1800')) AS LastAuditDate " &
+                        "AND tblStockAudit.SubItemID=tblStockLevel.SubItemID AND tblStockAudit.StockAuditDate<='varToDate 23:59:59'), CONVERT(DATETIME,'01 Jan 1800')) AS LastAuditDate " &
                         "FROM tblStockLevel" & ItemJoin("tblStockLevel") &
                         "WHERE tblStockLevel.IsDeleted=0 AND tblStockLevel.IsAvailable=1 AND tblStockLevel.DepartmentAutoID='varDepartmentAutoID' " &
                         "AND tblStockLevel.YearID='varYearID' ORDER BY FullItemName"

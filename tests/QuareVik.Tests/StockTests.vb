@@ -45,6 +45,7 @@ Public Class StockTests
             SetLevels(r, 10, 5, 10, 60, 50)
             Click(f.lblUpdate)
             Assert.StartsWith("Please Enter Correct Value of Maximum Level", f.lblStatus.Text)
+            Assert.False(DefaultModule.objWaiting.Visible, "the wait box is closed after a refusal")
             NoErrors()
         End Using
         Dim s As DataRow = Rows("SELECT * FROM tblStockLevel WHERE ItemMAutoID=@p0 AND DepartmentAutoID=@p1 AND IsDeleted=0", rice, _Store).Single
@@ -127,12 +128,13 @@ Public Class StockTests
         Purchase(rice, 5, 2, first.AddDays(-3))
         Purchase(rice, 10, 2, Today)
         Transfer(rice, 3, kitchen, Today)
+        Dim oil As String = NewItem("Oil")
+        Purchase(oil, 4, 1, Today)
         Using f As New frmStockAnalysis
             f.Show()
             Dim r As DataGridViewRow = GridRow(f.dgvStockAnalysis, "colItemMAutoID", rice)
             Assert.Equal("5 10 3 12", Figures(r))
-            f.dgvStockAnalysis.CurrentCell = r.Cells("colResultTitle")
-            GetType(DataGridView).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.dgvStockAnalysis, {EventArgs.Empty})
+            DoubleClick(r)
             Assert.Equal("0 3 0 3", Figures(GridRow(f.dgvStockAnalysis, "colLocationAutoID", kitchen)))
             Assert.Equal("5 10 3 12", Figures(GridRow(f.dgvStockAnalysis, "colLocationAutoID", _Store)))
 
@@ -143,6 +145,9 @@ Public Class StockTests
                                End Sub)
             Click(f.lblFromDate)
             Assert.Equal("0 15 3 12", Figures(GridRow(f.dgvStockAnalysis, "colLocationAutoID", _Store)))
+            ' Back at the store, every item's figures are there again.
+            DoubleClick(GridRow(f.dgvStockAnalysis, "colLocationAutoID", _Store))
+            Assert.Equal("0 4 0 4", Figures(GridRow(f.dgvStockAnalysis, "colItemMAutoID", oil)))
             NoErrors()
         End Using
     End Sub
@@ -184,6 +189,11 @@ Public Class StockTests
         Sql("INSERT INTO tblStockTransactionD (StockTransactionDAutoID, StockTransactionMAutoID, ItemMAutoID, SubItemID, ItemName, TransactionQuantity) VALUES (@p0, @p1, @p2, 0, 'x', @p3)", NewID(), m, Item, Quantity)
         DefaultModule._StoredProcedureClass.UpdateClosingBalance(_Store, Item, 0, Day)
         DefaultModule._StoredProcedureClass.UpdateClosingBalance(Destination, Item, 0, Day)
+    End Sub
+
+    Private Shared Sub DoubleClick(r As DataGridViewRow)
+        r.DataGridView.CurrentCell = r.Cells("colResultTitle")
+        GetType(DataGridView).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(r.DataGridView, {EventArgs.Empty})
     End Sub
 
     Private Shared Function Figures(r As DataGridViewRow) As String

@@ -959,7 +959,7 @@ Public Class MyReports
             dr_Inventory = dt.NewRow
             With dr_Inventory
                 .Item("Date") = sToDate
-                .Item("In Quantity") = _StoredProcedureClass.GetClosingBalance(ItemMAutoID, SubItemID, LocationAutoID, CDate(sToDate))
+                .Item("In Quantity") = _StoredProcedureClass.GetClosingBalance(ItemMAutoID, SubItemID, LocationAutoID, CDate(sToDate).AddDays(1))
                 If Val(.Item("In Quantity").ToString) <> 0 Then
                     MyItemApplicablePurchaseInformation = GetItemApplicablePurchaseInfo(ItemMAutoID, SubItemID)
                     .Item("In Unit") = MyItemApplicablePurchaseInformation.LastApplicableUOMTitle

@@ -17,8 +17,13 @@ Namespace LiveLineD20
     Public Class Report30
         Private Const Width As Integer = 40
         Private _Report As String
+        ''' <summary>The program's connection and its application id, which the reports are made for.</summary>
+        Private ReadOnly _Connection As SqlConnection
+        Private ReadOnly _ApplicationAutoID As String
 
         Public Sub New(Connection As SqlConnection, ApplicationAutoID As String)
+            _Connection = Connection
+            _ApplicationAutoID = ApplicationAutoID
         End Sub
 
         Public Sub Generate(Type As ReportTypes, Tables As DataTableCollection, OrganizationID As String, LocationID As String)

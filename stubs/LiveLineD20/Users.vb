@@ -103,20 +103,21 @@ Namespace LiveLineD20
 
         ''' <summary>The licence check. The stand-in holds no licence key and makes none, so it refuses.</summary>
         Friend Function Check() As Boolean
-            Return Info.KeyGUID IsNot Nothing
+            Return False
         End Function
     End Class
 
     ''' <summary>
     ''' Shows while it checks the licence. The check refuses; a demo (New(True)) then goes on while TableName holds no
-    ''' more than DemoCount rows. Otherwise it says why and sets CloseApplication.
+    ''' more than DemoCount rows. Otherwise it says why, sets CloseApplication and stays until it is closed.
     ''' </summary>
     Public Class Splash
         Inherits Form
         Public TableName As String
         Public DemoCount As Integer
         Private ReadOnly _Demo As Boolean
-        Private ReadOnly _Status As New Label With {.Location = New Point(20, 120), .Size = New Size(380, 40), .Text = "Checking licence ..."}
+        Private ReadOnly _Status As New Label With {.Location = New Point(20, 100), .Size = New Size(380, 56), .Text = "Checking licence ..."}
+        Private ReadOnly _Close As New Button With {.Text = "&Close", .Location = New Point(324, 162), .Size = New Size(76, 28), .Visible = False}
         Private _Checked As Boolean
 
         Public Sub New(Demo As Boolean)
@@ -125,16 +126,17 @@ Namespace LiveLineD20
             FormBorderStyle = FormBorderStyle.FixedSingle
             ControlBox = False
             StartPosition = FormStartPosition.CenterScreen
-            ClientSize = New Size(420, 170)
+            ClientSize = New Size(420, 200)
             Dim title As New Label With {.Text = ProgramInfo.Name, .Dock = DockStyle.Top, .Height = 90, .TextAlign = ContentAlignment.MiddleCenter,
                                          .Font = New Font(FontFamily.GenericSansSerif, 24, FontStyle.Bold)}
             Skin.SkinTitle(title)
-            Controls.AddRange({_Status, title})
+            AddHandler _Close.Click, Sub() Close()
+            Controls.AddRange({_Status, _Close, title})
             Skin.SkinForm(Me)
             AddHandler Shown, Sub()
                                   Refresh()
                                   CheckLicence()
-                                  Close()
+                                  If Not _Close.Visible Then Close()
                               End Sub
         End Sub
 
@@ -150,7 +152,7 @@ Namespace LiveLineD20
             Try
                 If License.Check() Then Exit Sub
                 If Not _Demo Then
-                    Refuse("There is no licence key for this machine (" & License.Info.LocalMACAddress & ").")
+                    Refuse("There is no licence key for this machine (" & License.Info.LocalMACAddress & "), so the program closes.")
                     Exit Sub
                 End If
                 Dim rows As Integer = DB.GetRowCount(TableName, Nothing)
@@ -163,16 +165,17 @@ Namespace LiveLineD20
                     _Status.Text = "Demo: " & TableName & " holds " & rows & " of " & DemoCount & " rows."
                 End If
             Catch ex As Exception
-                CloseApplication = True
-                ShowError(Err)
+                Refuse("The licence could not be checked, so the program closes: " & ex.Message)
             End Try
         End Sub
 
         Private Sub Refuse(Message As String)
             CloseApplication = True
             _Status.Text = Message
-            Dim msg As New MessageBox2(Message, "Licence", MessageBox2.MessageIcons.Error)
-            msg.ShowDialog()
+            _Status.ForeColor = Color.FromArgb(255, 223, 58, 58)
+            _Close.Visible = True
+            AcceptButton = _Close
+            _Close.Focus()
         End Sub
     End Class
 

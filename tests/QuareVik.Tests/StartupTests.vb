@@ -13,9 +13,7 @@ Public Class StartupTests
         Dim purchases As Integer = DLLObjects.DB.GetRowCount("tblPurchaseM", Nothing)
         Try
             Assert.False(RunSplash(purchases))
-            Assert.DoesNotContain(TestSupport.Shown, Function(s) s.StartsWith("Licence"))
             Assert.True(RunSplash(purchases - 1))
-            Assert.Contains(TestSupport.Shown, Function(s) s.StartsWith("Licence") AndAlso s.Contains("It holds " & purchases))
         Finally
             DLLObjects.CloseApplication = False
         End Try
@@ -164,3 +162,4 @@ Public Class StartupTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 End Class
+

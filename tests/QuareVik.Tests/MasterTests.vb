@@ -118,13 +118,7 @@ Public Class MasterTests
     End Sub
 
 #Region "Helpers"
-    Private Sub NoErrors()
-        Assert.DoesNotContain(TestSupport.Shown, Function(s) s.StartsWith("Error"))
-    End Sub
 
-    Private Shared Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
 
     Private Shared Function Find(Of T As Control)(f As Form, Name As String) As T
         Return CType(f.Controls.Find(Name, True).Single, T)
@@ -141,21 +135,6 @@ Public Class MasterTests
         Return Nothing
     End Function
 
-    Private Shared Function Rows(Statement As String, ParamArray Values() As Object) As List(Of DataRow)
-        Using cn As New SqlClient.SqlConnection(DLLObjects.DB.ConnectionString), cmd As New SqlClient.SqlCommand(Statement, cn)
-            For i As Integer = 0 To Values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            Dim dt As New DataTable
-            Using da As New SqlClient.SqlDataAdapter(cmd)
-                da.Fill(dt)
-            End Using
-            Return dt.Rows.Cast(Of DataRow).ToList
-        End Using
-    End Function
 
-    Private Shared Function Value(Statement As String, ParamArray Values() As Object) As Object
-        Return Rows(Statement, Values).First()(0)
-    End Function
 #End Region
 End Class

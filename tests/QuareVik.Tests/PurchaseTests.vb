@@ -230,9 +230,6 @@ Public Class PurchaseTests
         Return CDbl(Value("SELECT ClosingBalance FROM tblStockLevel WHERE ItemMAutoID=@p0 AND DepartmentAutoID=@p1 AND IsDeleted=0", Item, If(Location, _Store)))
     End Function
 
-    Private Sub NoErrors()
-        Assert.DoesNotContain(TestSupport.Shown, Function(s) s.StartsWith("Error"))
-    End Sub
 
     ''' <summary>Picks the row titled Title in a ShowChoice or ShowSearch, as typing it and pressing Enter would.</summary>
     Private Shared Sub Pick(Dialog As Form, Title As String)
@@ -244,29 +241,11 @@ Public Class PurchaseTests
         Key(Dialog, Keys.Enter)
     End Sub
 
-    Private Shared Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
 
     Private Shared Sub Key(c As Control, k As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(k)})
     End Sub
 
-    Private Shared Function Rows(Statement As String, ParamArray Values() As Object) As List(Of DataRow)
-        Using cn As New SqlClient.SqlConnection(DLLObjects.DB.ConnectionString), cmd As New SqlClient.SqlCommand(Statement, cn)
-            For i As Integer = 0 To Values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            Dim dt As New DataTable
-            Using da As New SqlClient.SqlDataAdapter(cmd)
-                da.Fill(dt)
-            End Using
-            Return dt.Rows.Cast(Of DataRow).ToList
-        End Using
-    End Function
 
-    Private Shared Function Value(Statement As String, ParamArray Values() As Object) As Object
-        Return Rows(Statement, Values).First()(0)
-    End Function
 #End Region
 End Class

@@ -139,29 +139,11 @@ Public Class StnTests
         Return CDbl(Rows("SELECT ClosingBalance FROM tblStockLevel WHERE ItemMAutoID=@p0 AND DepartmentAutoID=@p1 AND IsDeleted=0", Item, Location).Single()("ClosingBalance"))
     End Function
 
-    Private Sub NoErrors()
-        Assert.DoesNotContain(TestSupport.Shown, Function(s) s.StartsWith("Error"))
-    End Sub
 
     Private Shared Sub Press(f As Form, Key As Keys)
         GetType(Form).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {New KeyEventArgs(Key)})
     End Sub
 
-    Private Shared Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
 
-    Private Shared Function Rows(Statement As String, ParamArray Values() As Object) As List(Of DataRow)
-        Using cn As New SqlClient.SqlConnection(DLLObjects.DB.ConnectionString), cmd As New SqlClient.SqlCommand(Statement, cn)
-            For i As Integer = 0 To Values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            Dim dt As New DataTable
-            Using da As New SqlClient.SqlDataAdapter(cmd)
-                da.Fill(dt)
-            End Using
-            Return dt.Rows.Cast(Of DataRow).ToList
-        End Using
-    End Function
 #End Region
 End Class

@@ -213,25 +213,7 @@ Public Class StockTests
         Return Grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) Convert.ToString(r.Cells(Column).Value) = Value)
     End Function
 
-    Private Sub NoErrors()
-        Assert.DoesNotContain(TestSupport.Shown, Function(s) s.StartsWith("Error"))
-    End Sub
 
-    Private Shared Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
 
-    Private Shared Function Rows(Statement As String, ParamArray Values() As Object) As List(Of DataRow)
-        Using cn As New SqlClient.SqlConnection(DLLObjects.DB.ConnectionString), cmd As New SqlClient.SqlCommand(Statement, cn)
-            For i As Integer = 0 To Values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            Dim dt As New DataTable
-            Using da As New SqlClient.SqlDataAdapter(cmd)
-                da.Fill(dt)
-            End Using
-            Return dt.Rows.Cast(Of DataRow).ToList
-        End Using
-    End Function
 #End Region
 End Class

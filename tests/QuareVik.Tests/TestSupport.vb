@@ -61,6 +61,34 @@ Public Module TestSupport
         End Using
     End Sub
 
+    ''' <summary>The rows of a query for the test's own checks, with @p0, @p1… as parameters.</summary>
+    Public Function Rows(Statement As String, ParamArray Values() As Object) As List(Of DataRow)
+        Using cn As New SqlClient.SqlConnection(LiveLineD20.DLLObjects.DB.ConnectionString), cmd As New SqlClient.SqlCommand(Statement, cn)
+            For i As Integer = 0 To Values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, Values(i))
+            Next
+            Dim dt As New DataTable
+            Using da As New SqlClient.SqlDataAdapter(cmd)
+                da.Fill(dt)
+            End Using
+            Return dt.Rows.Cast(Of DataRow).ToList
+        End Using
+    End Function
+
+    Public Function Value(Statement As String, ParamArray Values() As Object) As Object
+        Return Rows(Statement, Values).First()(0)
+    End Function
+
+    ''' <summary>Clicks a control as the user would: its Click handlers run, also on labels.</summary>
+    Public Sub Click(c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>No dialog of the test showed an error.</summary>
+    Public Sub NoErrors()
+        Assert.DoesNotContain(Shown, Function(s) s.StartsWith("Error"))
+    End Sub
+
     Public Function NewID() As String
         Return Guid.NewGuid.ToString
     End Function

@@ -38,6 +38,11 @@ INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) 
 INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2030, 3, 'Raw Material (BOM)', 0);
 INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2030, 4, 'Raw Material (Ingredient)', 0);
 INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2030, 5, 'Self Consumables', 0);
+-- 2002 item groups and the invoice groups: an item is saved with one of each, and no screen makes them
+INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2002, 1, 'General', 0);
+INSERT INTO dbo.ST_InvoiceGroup (InvoiceGroupID, InvoiceGroupTitle, IsDeleted) VALUES (1, 'General', 0);
+-- 2005 sub items: 0 is an item's own row, which the item screen selects first
+INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2005, 0, 'Regular', 0);
 -- 2040 location categories (LOCATION_CATEGORY)
 INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2040, 0, 'Warehouse / Godown', 0);
 INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2040, 1, 'POS', 0);

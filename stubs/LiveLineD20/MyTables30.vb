@@ -27,8 +27,6 @@ Namespace LiveLineD20
             Public Table As DataTable
             ''' <summary>Columns the database fills itself (IDENTITY): never written.</summary>
             Public Identity As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
-            ''' <summary>Columns that take no NULL: a new row starts them at their type's zero.</summary>
-            Public NotNull As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
             ''' <summary>Rows made by GetRow/FindRow and not yet handed to UpdateRow, by key.</summary>
             Public Pending As New Dictionary(Of String, DataRow)(StringComparer.OrdinalIgnoreCase)
 
@@ -67,7 +65,6 @@ Namespace LiveLineD20
             End Using
             For Each c As DataColumn In schema.Columns
                 If c.AutoIncrement Then t.Identity.Add(c.ColumnName)
-                If Not c.AllowDBNull Then t.NotNull.Add(c.ColumnName)
                 ' The database decides what it takes; the buffer only holds the values.
                 c.AutoIncrement = False
                 c.AllowDBNull = True
@@ -162,7 +159,8 @@ Namespace LiveLineD20
         Private Function NewRow(t As BufferTable) As DataRow
             Dim dr As DataRow = t.Table.NewRow
             For Each c As DataColumn In t.Table.Columns
-                If t.NotNull.Contains(c.ColumnName) AndAlso Not t.Identity.Contains(c.ColumnName) Then dr(c) = ZeroOf(c.DataType)
+                ' Numbers and flags start at 0 and False, as the schema's defaults do; text and dates stay empty.
+                If Not t.Identity.Contains(c.ColumnName) Then dr(c) = ZeroOf(c.DataType)
             Next
             Dim key As String = Guid.NewGuid.ToString
             dr(t.KeyField) = key

@@ -14,17 +14,14 @@ Public Class ItemTests
         CurrentUser.UserTitle = "Administrator"
         CurrentUser.LoginInfo.AuthenticationSignature = "test"
         DefaultModule.MyLocation = New LocationR("PS")
-        ' The lists the item form picks from must not be empty: groups and invoice groups have no
-        ' screen of their own, the others are made with the Prompt editor (as the first test does).
-        For Each separator In {2001, 2002, 2005, 2021, 2033}
+        ' An item is saved with a value of each list it picks from. The seed gives groups, invoice
+        ' groups and sub items; categories, sub groups and counters are made with the Prompt editor
+        ' (as the first test does), so a new database may have none yet.
+        For Each separator In {2001, 2021, 2033}
             If CInt(Value("SELECT COUNT(*) FROM ST_Prompts WHERE PromptSeparator=@p0 AND IsDeleted=0", separator)) = 0 Then
                 Sql("INSERT INTO ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (@p0, 1, @p1, 0)", separator, "General " & separator)
             End If
         Next
-        If CInt(Value("SELECT COUNT(*) FROM ST_InvoiceGroup WHERE IsDeleted=0")) = 0 Then
-            Sql("INSERT INTO ST_InvoiceGroup (InvoiceGroupID, InvoiceGroupTitle, IsDeleted) VALUES (1, 'General', 0)")
-            DefaultModule.objBuffer.Refresh()
-        End If
     End Sub
 
     <Fact>
@@ -63,6 +60,23 @@ Public Class ItemTests
             Assert.Equal(category, f.cmbItemCategory.Text)
             Dim lines = f.dgvSubItemDetails.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("colSubItem").Value) & "=" & CStr(r.Cells("colAmount").Value)).OrderBy(Function(x) x)
             Assert.Equal({large & "=70", small & "=40"}.OrderBy(Function(x) x), lines)
+        End Using
+        ' The dashboard reloads the items after Manage Items closes; the screens that pick items list them.
+        DefaultModule.LoadItems()
+        Assert.Equal({name & " (" & large & ")", name & " (" & small & ")"},
+                     DefaultModule.dtItems.Select("ItemName='" & name & "'", "FullItemName").Select(Function(r) CStr(r("FullItemName"))))
+        NoErrors()
+    End Sub
+
+    <Fact>
+    Public Sub ManageItemsOpenedForAnItemFromAPurchaseShowsThatItem()
+        Dim name As String = "Jam " & NewID()
+        Dim item As String = NewItem(name)
+        Using f As New ItemManagement(AppEnums.ITEMPOSMODE.DORDERO_INVENTORY)
+            f.SetReferenceItemAutoID = SubItem(item)
+            f.Show()
+            Assert.Equal(name, f.txtItemName.Text)
+            Assert.Equal("C" & name.GetHashCode, CStr(f.dgvSubItemDetails.Rows(0).Cells("colItemCode").Value))
         End Using
         NoErrors()
     End Sub
@@ -191,33 +205,8 @@ Public Class ItemTests
         Return CStr(Value("SELECT ItemDAutoID FROM tblItemD WHERE ItemMAutoID=@p0", Item))
     End Function
 
-    Private Sub NoErrors()
-        Assert.DoesNotContain(TestSupport.Shown, Function(s) s.StartsWith("Error"))
-    End Sub
-
-    Private Shared Sub Click(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     Private Shared Sub KeyDown(c As Control, k As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(k)})
     End Sub
-
-    Private Shared Function Rows(Statement As String, ParamArray Values() As Object) As List(Of DataRow)
-        Using cn As New SqlClient.SqlConnection(DLLObjects.DB.ConnectionString), cmd As New SqlClient.SqlCommand(Statement, cn)
-            For i As Integer = 0 To Values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, Values(i))
-            Next
-            Dim dt As New DataTable
-            Using da As New SqlClient.SqlDataAdapter(cmd)
-                da.Fill(dt)
-            End Using
-            Return dt.Rows.Cast(Of DataRow).ToList
-        End Using
-    End Function
-
-    Private Shared Function Value(Statement As String, ParamArray Values() As Object) As Object
-        Return Rows(Statement, Values).First()(0)
-    End Function
 #End Region
 End Class

@@ -8,11 +8,7 @@ Imports LiveLineD20
 ''' </summary>
 Public Class ItemTests
     Public Sub New()
-        TestSupport.Reset()
-        CurrentUser.IsSuperAdmin = True
-        CurrentUser.UserInfoAutoID = "ADMIN"
-        CurrentUser.UserTitle = "Administrator"
-        CurrentUser.LoginInfo.AuthenticationSignature = "test"
+        SignInAsAdministrator()
         DefaultModule.MyLocation = New LocationR("PS")
         ' An item is saved with a value of each list it picks from. The seed gives groups, invoice
         ' groups and sub items; categories, sub groups and counters are made with the Prompt editor

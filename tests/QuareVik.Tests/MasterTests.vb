@@ -7,10 +7,7 @@ Imports LiveLineD20
 ''' </summary>
 Public Class MasterTests
     Public Sub New()
-        TestSupport.Reset()
-        CurrentUser.IsSuperAdmin = True
-        CurrentUser.UserInfoAutoID = "ADMIN"
-        CurrentUser.UserTitle = "Administrator"
+        SignInAsAdministrator()
         DefaultModule.MyLocation = New LocationR("PS")
     End Sub
 

@@ -15,12 +15,7 @@ Public Class PurchaseTests
     Private _UnitID As Integer
 
     Public Sub New()
-        TestSupport.Reset()
-        CurrentUser.IsSuperAdmin = True
-        CurrentUser.UserInfoAutoID = "ADMIN"
-        CurrentUser.UserTitle = "Administrator"
-        CurrentUser.OrganizationID = "1"
-        CurrentUser.LocationID = "PS"
+        SignInAsAdministrator()
         Sql("INSERT INTO tblLocation (LocationAutoID, LocationType, LocationCategoryID, LocationTitle, Description) VALUES (@p0, 'Store', 0, @p1, 'test')", _Store, "Store " & _Store)
         DefaultModule.MyLocation = New LocationR(_Store)
         Sql("INSERT INTO ST_ContactManager (ContactManagerAutoID, ContactTitle, ContactSubTypeID, Mobile) VALUES (@p0, @p1, 2, @p2)", _Supplier, "Supplier " & _Supplier, _Mobile)

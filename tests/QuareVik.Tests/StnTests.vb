@@ -12,11 +12,7 @@ Public Class StnTests
     Private ReadOnly _Kitchen As String = NewID()
 
     Public Sub New()
-        CurrentUser.IsSuperAdmin = True
-        CurrentUser.UserInfoAutoID = "ADMIN"
-        CurrentUser.UserTitle = "Administrator"
-        CurrentUser.OrganizationID = "1"
-        CurrentUser.LocationID = "PS"
+        SignInAsAdministrator()
         ApplicationEssential.MyTodaysDate = DLLObjects.DB.GetDateTime
         Sql("INSERT INTO tblLocation (LocationAutoID, LocationType, LocationCategoryID, LocationTitle, Description) VALUES (@p0, 'Store', 0, @p1, 'test')", _Store, "Store " & _Store)
         Sql("INSERT INTO tblLocation (LocationAutoID, LocationType, LocationCategoryID, LocationTitle, Description) VALUES (@p0, 'Kitchen', 3, @p1, 'test')", _Kitchen, "Kitchen " & _Kitchen)

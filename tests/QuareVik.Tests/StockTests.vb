@@ -11,11 +11,7 @@ Public Class StockTests
     Private ReadOnly _Store As String = NewID()
 
     Public Sub New()
-        CurrentUser.IsSuperAdmin = True
-        CurrentUser.UserInfoAutoID = "ADMIN"
-        CurrentUser.UserTitle = "Administrator"
-        CurrentUser.OrganizationID = "1"
-        CurrentUser.LocationID = "PS"
+        SignInAsAdministrator()
         ApplicationEssential.MyTodaysDate = DLLObjects.DB.GetDateTime
         If DefaultModule.objWaiting Is Nothing Then DefaultModule.objWaiting = New Waiting
         Sql("INSERT INTO tblLocation (LocationAutoID, LocationType, LocationCategoryID, LocationTitle, Description) VALUES (@p0, 'Store', 0, @p1, 'test')", _Store, "Store " & _Store)

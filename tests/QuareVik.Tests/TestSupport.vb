@@ -89,6 +89,18 @@ Public Module TestSupport
         Assert.DoesNotContain(Shown, Function(s) s.StartsWith("Error"))
     End Sub
 
+    ''' <summary>The tests of the screens work as the seeded administrator (a super admin) would.</summary>
+    Public Sub SignInAsAdministrator()
+        With LiveLineD20.DLLObjects.CurrentUser
+            .IsSuperAdmin = True
+            .UserInfoAutoID = "ADMIN"
+            .UserTitle = "Administrator"
+            .OrganizationID = "1"
+            .LocationID = "PS"
+            .LoginInfo.AuthenticationSignature = "test"
+        End With
+    End Sub
+
     Public Function NewID() As String
         Return Guid.NewGuid.ToString
     End Function

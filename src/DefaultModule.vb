@@ -31,7 +31,7 @@ Module DefaultModule
     Public _StoredProcedureClass As New StoredProcedureClass
     Public _MyReports As New MyReports
     Public _Enivornment As New InventoryEnvironment
-    Public _MyPath As String = Application.StartupPath & "\Environment\"
+    Public _MyPath As String = IO.Path.Combine(Application.StartupPath, "Environment") & IO.Path.DirectorySeparatorChar
     Public MyItemInfo As MyItem = Nothing
     Public dtItems As New DataTable
     Public Sub StartApplication()
@@ -324,6 +324,7 @@ Module DefaultModule
         Authentication.ShowDialog()
         ' The merge form opens only when authentication returns a non-default ReturnType.
         If Not Authentication.GetResults.ReturnType = Nothing Then
+            LoadItems()
             Dim MyViewer As New frmMergeItems
             MyViewer.ShowDialog()
         End If

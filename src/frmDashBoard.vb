@@ -507,6 +507,7 @@ Public Class frmDashBoard
     Private Sub LoadReports(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblLoadingCaption.Click
         ' Each Get* method catches its own errors, so one failing query does not stop the others
         ' or leave the caption stuck on "Loading...".
+        ClearReportTitles()
         lblLoadingCaption.Text = "Loading..."
 
         GetItemBelowMinimumLevel()

@@ -357,6 +357,8 @@ Partial Public Class frmPurchase
                     .Item("PurchasePrice") = Val(drPurchaseD("PurchasePrice").ToString)
                     .Item("PurchaseQuantity") = Val(drPurchaseD("PurchaseQuantity").ToString)
                     .Item("ApplicableQuantity") = Val(drPurchaseD("ApplicableQuantity").ToString)
+                    .Item("ApplicableUOMID") = Val(drPurchaseD("ApplicableUOMID").ToString)
+                    .Item("ApplicableUnitPrice") = Val(drPurchaseD("ApplicableUnitPrice").ToString)
                     .Item("PurchaseAmount") = Val(drPurchaseD("PurchaseQuantity").ToString) * Val(drPurchaseD("PurchasePrice").ToString)
                     .Item("VATAmount") = Val(drPurchaseD("VATAmount").ToString)
                     .Item("ServiceTaxAmount") = Val(drPurchaseD("ServiceTaxAmount").ToString)
@@ -367,6 +369,7 @@ Partial Public Class frmPurchase
                 _Purchase.UpdateRow("tblPurchaseD", drTr)
             Next
             SetDataToGrid()
+            CalculateTotalNetAmount()
             lbldgvItemName.Text = "Item Name [ " & dgvPurchaseDetails.RowCount & " Item(s) ]"
             lblSuppierName.Text = _suppName
             lblSuppierName.Tag = _supp

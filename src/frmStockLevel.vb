@@ -275,13 +275,15 @@ Public Class frmStockLevel
                 _StockLevel.SubItemID = ItemsRow(0)("SubItemID")
                 _StockLevel.DepartmentAutoID = lblTitle.Tag
                 _StockLevel.RackReference = .Cells("colRackReference").Value.ToString
+                ' The stored opening balance comes off the closing balance before the grid's
+                ' value replaces it, and the new one goes on below, so the closing balance moves
+                ' by the change of the opening balance only (a new row starts from 0).
+                _StockLevel.ClosingBalance -= _StockLevel.OpeningBalance
                 _StockLevel.OpeningBalance = Val(.Cells("colOpeningBalance").Value.ToString)
                 _StockLevel.ReorderLevel = Val(.Cells("colReorderLevel").Value.ToString)
                 _StockLevel.BufferLevel = Val(.Cells("colBufferLevel").Value.ToString)
                 _StockLevel.MaximumLevel = Val(.Cells("colMaximumLevel").Value.ToString)
                 _StockLevel.MinimumLevel = Val(.Cells("colMinimumLevel").Value.ToString)
-                ' Adds the opening balance onto the object's current ClosingBalance rather than
-                ' replacing it.
                 _StockLevel.ClosingBalance += _StockLevel.OpeningBalance
                 _StockLevel.IsAvailable = .Cells("colIsAvailable").Value
                 _StockLevel.UserAutoID = CurrentUser.UserInfoAutoID

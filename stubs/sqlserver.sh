@@ -46,8 +46,9 @@ if ! pg pg_ctl -D "$DATA" status >/dev/null 2>&1; then
     pg pg_ctl -D "$DATA" -w -l "$DATA/postgres.log" start >/dev/null
 fi
 
+build() { out=$(dotnet build "$HERE/SqlServer/SqlServer.vbproj" -c Release -nologo -v q 2>&1) || { echo "$out" >&2; exit 1; }; }
 if ! standin_up; then
-    out=$(dotnet build "$HERE/SqlServer/SqlServer.vbproj" -c Release -nologo -v q 2>&1) || { echo "$out" >&2; exit 1; }
+    build
     nohup dotnet "$DLL" --port $PORT --pg "$PGCONN" >>"$LOG" 2>&1 &
     echo $! >"$PID"
     for _ in $(seq 1 100); do port_open $PORT && break; sleep 0.2; done
@@ -55,5 +56,6 @@ if ! standin_up; then
 fi
 
 if ! db_exists; then
+    [ -f "$DLL" ] || build
     dotnet "$DLL" --pg "$PGCONN" --load "$DB" "$ROOT/src/Database/Schema.sql" "$ROOT/src/Database/Seed.sql"
 fi

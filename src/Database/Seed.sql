@@ -71,3 +71,6 @@ INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) 
 INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2055, 501, 'Auto Consumption', 0);
 INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2055, 502, 'Auto Disposal / Scrap', 0);
 INSERT INTO dbo.ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2055, 503, 'Auto Suspense', 0);
+-- Taxes a purchase chooses from (frmTax): one VAT (TAX_GROUP.VAT = 1) and one service tax (TAX_GROUP.ST = 2)
+INSERT INTO dbo.ST_Tax (TaxAutoID, TaxID, TaxGroupID, TaxTitle, TaxValue, IsDeleted) VALUES ('VAT', 1, 1, 'VAT', 0, 0);
+INSERT INTO dbo.ST_Tax (TaxAutoID, TaxID, TaxGroupID, TaxTitle, TaxValue, IsDeleted) VALUES ('ST', 2, 2, 'Service Tax', 0, 0);

@@ -31,12 +31,27 @@ Public Class DashboardTests
 
     <Fact>
     Public Sub BelowMinimumAndBelowReorderListOnlyTheItemsUnderTheirLevel()
-        MakeItem("Low " & _Location, 3, 10, 5)
+        Dim low As String = MakeItem("Low " & _Location, 3, 10, 5)
         MakeItem("Enough " & _Location, 20, 10, 5)
         MakeItem("Between " & _Location, 7, 10, 5)
         Dim asOn As String = Format(_MyDate, "dd MMM yyyy")
         Assert.Equal({"Between " & _Location, "Low " & _Location}, Names(_MyReports.LoadStockStatementReport(asOn, _Location, 5)))
         Assert.Equal({"Low " & _Location}, Names(_MyReports.LoadStockStatementReport(asOn, _Location, 4)))
+
+        ' On the dashboard, Load Reports again after a purchase shows the new count.
+        Sql("INSERT INTO tblLocation (LocationAutoID, LocationType, LocationCategoryID, LocationTitle, Description) VALUES (@p0, 'Store', 0, @p0, 'test')", _Location)
+        DefaultModule.objSetting = New Settings(NewID())
+        If DefaultModule.objWaiting Is Nothing Then DefaultModule.objWaiting = New Waiting
+        Using f As New frmDashBoard
+            f.Show()
+            DefaultModule.MyLocation = New LocationR(_Location)
+            TestSupport.Click(f.lblLoadingCaption)
+            Assert.Equal("Below Minimum [ 2 ]", f.lblMinimumLevel.Text)
+            Purchase(low, 10, _Today)
+            TestSupport.Click(f.lblLoadingCaption)
+            Assert.Equal("Below Minimum [ 1 ]", f.lblMinimumLevel.Text)
+            NoErrors()
+        End Using
     End Sub
 
     <Fact>

@@ -126,21 +126,28 @@ Public Class ItemTests
         Dim line As String = NewID()
         Sql("INSERT INTO tblPurchaseD (PurchaseDAutoID, PurchaseMAutoID, ItemMAutoID, ItemDAutoID, SubItemID, PurchaseQuantity) VALUES (@p0, @p1, @p2, @p3, 0, 5)", line, NewID(), merged, SubItem(merged))
         Try
-            Using f As New frmMergeItems
-                f.Show()
-                f.lblItemToMerge.Tag = SubItem(merged)
-                f.lblItemMergeWith.Tag = SubItem(kept)
-                ' The dashboard reloads the items after Manage Items closes; the merge recalculates their balances.
-                DefaultModule.LoadItems()
-                TestSupport.Answer(Sub(d) TestSupport.Click(d, "Yes"))
-                Click(f.lblSelect)
-            End Using
+            ' Both items are made after the last LoadItems, as in one Manage Items visit; F6 asks for authentication first.
+            TestSupport.Answer(Sub(d)
+                                   AllControls(d).First(Function(c) c.Name = "txtUserName").Text = "admin"
+                                   AllControls(d).First(Function(c) c.Name = "txtPassword").Text = "admin"
+                                   TestSupport.Click(d, "OK")
+                               End Sub)
+            TestSupport.Answer(Sub(d)
+                                   Dim f = CType(d, frmMergeItems)
+                                   f.lblItemToMerge.Tag = SubItem(merged)
+                                   f.lblItemMergeWith.Tag = SubItem(kept)
+                                   TestSupport.Answer(Sub(y) TestSupport.Click(y, "Yes"))
+                                   Click(f.lblSelect)
+                                   f.Close()
+                               End Sub)
+            DefaultModule.ItemMerge()
             Dim moved As DataRow = Rows("SELECT * FROM tblPurchaseD WHERE PurchaseDAutoID=@p0", line).Single
             Assert.Equal(kept, moved("ItemMAutoID"))
             Assert.Equal(SubItem(kept), moved("ItemDAutoID"))
             Assert.Empty(Rows("SELECT * FROM tblItemD WHERE ItemMAutoID=@p0", merged))
             Assert.Empty(Rows("SELECT * FROM tblItemM WHERE ItemMAutoID=@p0", merged))
             Assert.Contains(TestSupport.Shown, Function(s) s.Contains("Items Merged Sucessfully"))
+            Assert.Single(Rows("SELECT * FROM tblStockLevel WHERE ItemMAutoID=@p0 AND DepartmentAutoID='PS' AND IsDeleted=0", kept))
         Finally
             Sql("DELETE FROM tblPurchaseD WHERE PurchaseDAutoID=@p0", line)
         End Try

@@ -86,6 +86,20 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub TheSeededVATAndServiceTaxAreListedInTheTaxDialog()
+        Using f As New frmTax
+            f.Show()
+            For Each title In {"VAT", "Service Tax"}
+                f.cmbTaxTypeID.SelectedIndex = f.cmbTaxTypeID.FindStringExact(title)
+                f.txtAmount.Text = "5"
+                f.cmdSaveTax.PerformClick()
+            Next
+            NoErrors()
+            Assert.Equal({"1 VAT", "2 Service Tax"}, f.GetTaxDetails.Rows.Cast(Of DataRow).Select(Function(r) r("TaxGroupID") & " " & r("TaxTitle")).ToArray)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AChallanPostsNoVoucherAndTheInvoiceBillsItsOpenItemsWithoutCountingThemAgain()
         Dim rice As String = NewItem("Rice")
         Using f As New frmPurchase
@@ -127,12 +141,17 @@ Public Class PurchaseTests
             Assert.Equal("Supplier " & _Supplier, f.lblSuppierName.Text)
             Click(f.lblCopy)
             Assert.Equal("Purchase : New", f.lblTitle.Text.Split("["c)(0).Trim)
+            Assert.Equal(30.0, Val(f.lblShowTotalNetAmount.Text))
             Click(f.lblUpdate)
             NoErrors()
         End Using
-        Dim copies = Rows("SELECT PurchaseNumber, TotalNetAmount FROM tblPurchaseM WHERE StoreAutoID=@p0 ORDER BY PurchaseNumber", _Store)
+        Dim copies = Rows("SELECT PurchaseMAutoID, PurchaseNumber, TotalNetAmount FROM tblPurchaseM WHERE StoreAutoID=@p0 ORDER BY PurchaseNumber", _Store)
         Assert.Equal(2, copies.Count)
         Assert.Equal(30.0, CDbl(copies(1)("TotalNetAmount")))
+        Dim line As DataRow = Rows("SELECT ApplicableUOMID, ApplicableUnitPrice FROM tblPurchaseD WHERE PurchaseMAutoID=@p0", copies(1)("PurchaseMAutoID")).Single
+        Assert.Equal({_UnitID, 10.0}, {CDbl(line(0)), CDbl(line(1))})
+        Dim stored As DataRow = Rows("SELECT ApplicableUOMID, ApplicablePurchaseUnitPrice FROM tblItemD WHERE ItemMAutoID=@p0", rice).Single
+        Assert.Equal({_UnitID, 10.0}, {CDbl(stored(0)), CDbl(stored(1))})
         Assert.Equal(2, Rows("SELECT * FROM tblVouchers WHERE ContactManagerAutoID=@p0 AND IsDeleted=0", _Supplier).Count)
         Assert.Equal(6.0, Balance(rice))
     End Sub

@@ -45,7 +45,8 @@ Public Class StockTests
             NoErrors()
         End Using
         Dim s As DataRow = Rows("SELECT * FROM tblStockLevel WHERE ItemMAutoID=@p0 AND DepartmentAutoID=@p1 AND IsDeleted=0", rice, _Store).Single
-        Assert.Equal({10.0, 5.0, 10.0, 20.0, 50.0}, {"OpeningBalance", "BufferLevel", "ReorderLevel", "MinimumLevel", "MaximumLevel"}.Select(Function(c) CDbl(s(c))).ToArray)
+        ' Saved twice with the same opening: the closing balance holds it once.
+        Assert.Equal({10.0, 5.0, 10.0, 20.0, 50.0, 10.0}, {"OpeningBalance", "BufferLevel", "ReorderLevel", "MinimumLevel", "MaximumLevel", "ClosingBalance"}.Select(Function(c) CDbl(s(c))).ToArray)
         Assert.Equal("A2", s("RackReference"))
         Assert.True(CBool(s("IsAvailable")))
         Assert.Equal(DefaultModule.GetYearID(ApplicationEssential.MyTodaysDate), s("YearID"))

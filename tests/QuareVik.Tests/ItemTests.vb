@@ -127,11 +127,7 @@ Public Class ItemTests
         Sql("INSERT INTO tblPurchaseD (PurchaseDAutoID, PurchaseMAutoID, ItemMAutoID, ItemDAutoID, SubItemID, PurchaseQuantity) VALUES (@p0, @p1, @p2, @p3, 0, 5)", line, NewID(), merged, SubItem(merged))
         Try
             ' Both items are made after the last LoadItems, as in one Manage Items visit; F6 asks for authentication first.
-            TestSupport.Answer(Sub(d)
-                                   AllControls(d).First(Function(c) c.Name = "txtUserName").Text = "admin"
-                                   AllControls(d).First(Function(c) c.Name = "txtPassword").Text = "admin"
-                                   TestSupport.Click(d, "OK")
-                               End Sub)
+            Authenticate()
             TestSupport.Answer(Sub(d)
                                    Dim f = CType(d, frmMergeItems)
                                    f.lblItemToMerge.Tag = SubItem(merged)

@@ -197,15 +197,6 @@ Public Class StockTests
         Return String.Join(" ", {"colOpeningBalance", "colInwardQuantity", "colOutwardQuantity", "colClosingBalance"}.Select(Function(c) Val(Convert.ToString(r.Cells(c).Value))))
     End Function
 
-    ''' <summary>Answers the next Authentication as the seeded administrator.</summary>
-    Private Shared Sub Authenticate()
-        TestSupport.Answer(Sub(d)
-                               AllControls(d).First(Function(c) c.Name = "txtUserName").Text = "admin"
-                               AllControls(d).First(Function(c) c.Name = "txtPassword").Text = "admin"
-                               TestSupport.Click(d, "OK")
-                           End Sub)
-    End Sub
-
     Private Shared Function GridRow(Grid As DataGridView, Column As String, Value As String) As DataGridViewRow
         Return Grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) Convert.ToString(r.Cells(Column).Value) = Value)
     End Function

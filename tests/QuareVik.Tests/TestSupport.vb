@@ -101,6 +101,15 @@ Public Module TestSupport
         End With
     End Sub
 
+    ''' <summary>Answers the next Authentication as the seeded administrator.</summary>
+    Public Sub Authenticate()
+        Answer(Sub(d)
+                   AllControls(d).First(Function(c) c.Name = "txtUserName").Text = "admin"
+                   AllControls(d).First(Function(c) c.Name = "txtPassword").Text = "admin"
+                   Click(d, "OK")
+               End Sub)
+    End Sub
+
     Public Function NewID() As String
         Return Guid.NewGuid.ToString
     End Function

@@ -81,16 +81,12 @@ Namespace LiveLineD20
             "varSTNTypeCondition varDestinationCondition varItemCategoryIDCondition varItemGroupIDCondition varItemSubGroupIDCondition varItemDAutoIDCondition " &
             "ORDER BY tblStockTransactionM.TransactionDateTime, tblStockTransactionM.TransactionNumber, tblStockTransactionD.ItemName"
 
-        ''' <summary>Item × location pairs with consumption (types 51, 501) up to the date, with the item's names; the caller adds the stock figures.</summary>
-        Public ItemConsumptionAnalysis As String =
+        ' The item × location queries below share their columns and the joins that name each item.
+        Private Const ItemLocationColumns As String =
             "SELECT lp.ItemMAutoID, lp.SubItemID, lp.LocationAutoID, lp.LocationTitle, " &
             "tblItemM.ItemName+ISNULL(' ('+si.PromptTag+')','') AS ItemName, ISNULL(ic.PromptTag,'') AS ItemCategory, " &
-            "ISNULL(ig.PromptTag,'') AS ItemGroup, ISNULL(isg.PromptTag,'') AS ItemSubGroup " &
-            "FROM (SELECT DISTINCT tblStockTransactionD.ItemMAutoID, tblStockTransactionD.SubItemID, tblLocation.LocationAutoID, tblLocation.LocationTitle " &
-            "FROM tblStockTransactionM INNER JOIN tblStockTransactionD ON tblStockTransactionD.StockTransactionMAutoID=tblStockTransactionM.StockTransactionMAutoID AND tblStockTransactionD.IsDeleted=0 " &
-            "INNER JOIN tblLocation ON tblLocation.LocationAutoID=tblStockTransactionM.SourceAutoID AND tblLocation.IsDeleted=0 " &
-            "WHERE tblStockTransactionM.IsDeleted=0 AND tblStockTransactionM.TransactionTypeID IN (51,501) " &
-            "AND tblStockTransactionM.TransactionDateTime<='varToDate' varLocationAutoIDCondition) lp " &
+            "ISNULL(ig.PromptTag,'') AS ItemGroup, ISNULL(isg.PromptTag,'') AS ItemSubGroup "
+        Private Const ItemLocationNames As String =
             "INNER JOIN tblItemM ON tblItemM.ItemMAutoID=lp.ItemMAutoID AND tblItemM.IsDeleted=0 " &
             "LEFT JOIN ST_Prompts si ON si.PromptSeparator=2005 AND si.PromptValue=lp.SubItemID AND lp.SubItemID<>0 " &
             "LEFT JOIN ST_Prompts ic ON ic.PromptSeparator=2001 AND ic.PromptValue=tblItemM.ItemCategoryID " &
@@ -99,21 +95,23 @@ Namespace LiveLineD20
             "WHERE tblItemM.IsDeleted=0 varItemCategoryIDCondition varItemGroupIDCondition varItemSubGroupIDCondition " &
             "ORDER BY lp.LocationTitle, tblItemM.ItemName, lp.SubItemID"
 
+        ''' <summary>Item × location pairs with consumption (types 51, 501) up to the date, with the item's names; the caller adds the stock figures.</summary>
+        Public ItemConsumptionAnalysis As String =
+            ItemLocationColumns &
+            "FROM (SELECT DISTINCT tblStockTransactionD.ItemMAutoID, tblStockTransactionD.SubItemID, tblLocation.LocationAutoID, tblLocation.LocationTitle " &
+            "FROM tblStockTransactionM INNER JOIN tblStockTransactionD ON tblStockTransactionD.StockTransactionMAutoID=tblStockTransactionM.StockTransactionMAutoID AND tblStockTransactionD.IsDeleted=0 " &
+            "INNER JOIN tblLocation ON tblLocation.LocationAutoID=tblStockTransactionM.SourceAutoID AND tblLocation.IsDeleted=0 " &
+            "WHERE tblStockTransactionM.IsDeleted=0 AND tblStockTransactionM.TransactionTypeID IN (51,501) " &
+            "AND tblStockTransactionM.TransactionDateTime<='varToDate' varLocationAutoIDCondition) lp " &
+            ItemLocationNames
+
         ''' <summary>Item × location pairs stocked at the locations (available stock-level rows), with the item's names; the caller adds the stock figures.</summary>
         Public StockAnalysisReport As String =
-            "SELECT lp.ItemMAutoID, lp.SubItemID, lp.LocationAutoID, lp.LocationTitle, " &
-            "tblItemM.ItemName+ISNULL(' ('+si.PromptTag+')','') AS ItemName, ISNULL(ic.PromptTag,'') AS ItemCategory, " &
-            "ISNULL(ig.PromptTag,'') AS ItemGroup, ISNULL(isg.PromptTag,'') AS ItemSubGroup " &
+            ItemLocationColumns &
             "FROM (SELECT DISTINCT tblStockLevel.ItemMAutoID, tblStockLevel.SubItemID, tblLocation.LocationAutoID, tblLocation.LocationTitle " &
             "FROM tblStockLevel INNER JOIN tblLocation ON tblLocation.LocationAutoID=tblStockLevel.DepartmentAutoID AND tblLocation.IsDeleted=0 " &
             "WHERE tblStockLevel.IsDeleted=0 AND tblStockLevel.IsAvailable=1 varLocationAutoIDCondition) lp " &
-            "INNER JOIN tblItemM ON tblItemM.ItemMAutoID=lp.ItemMAutoID AND tblItemM.IsDeleted=0 " &
-            "LEFT JOIN ST_Prompts si ON si.PromptSeparator=2005 AND si.PromptValue=lp.SubItemID AND lp.SubItemID<>0 " &
-            "LEFT JOIN ST_Prompts ic ON ic.PromptSeparator=2001 AND ic.PromptValue=tblItemM.ItemCategoryID " &
-            "LEFT JOIN ST_Prompts ig ON ig.PromptSeparator=2002 AND ig.PromptValue=tblItemM.ItemGroupID " &
-            "LEFT JOIN ST_Prompts isg ON isg.PromptSeparator=2033 AND isg.PromptValue=tblItemM.ItemSubGroupID " &
-            "WHERE tblItemM.IsDeleted=0 varItemCategoryIDCondition varItemGroupIDCondition varItemSubGroupIDCondition " &
-            "ORDER BY lp.LocationTitle, tblItemM.ItemName, lp.SubItemID"
+            ItemLocationNames
 
         ''' <summary>The locations other than the default one (varLocationAutoID); the caller adds a column set for each.</summary>
         Public DepartmentList As String =

@@ -77,8 +77,11 @@ Public Class AssignImage
             ' either here on load or by BrowseImage.
             If (picImage.Image Is Nothing) = False Then
                 '                FILE COPY
-                IO.File.Copy(_MyImage, _MyPath & _
-                lblItemName.Tag.ToString & ".png", True)
+                If Not String.Equals(_MyImage, _MyPath & lblItemName.Tag.ToString & ".png", _
+                                     StringComparison.OrdinalIgnoreCase) Then
+                    IO.File.Copy(_MyImage, _MyPath & _
+                    lblItemName.Tag.ToString & ".png", True)
+                End If
 
                 Dim _Message2 As New MessageBox2("Image assign successfully to " & _
                                                  lblItemName.Text.ToString, "Assign Image", _
@@ -109,14 +112,17 @@ Public Class AssignImage
                 _MyImage = _OpenFileDialog.FileName.ToString
             Else
                 ' Cancelling the dialog leaves the shown picture and _MyImage as they were.
+                _OpenFileDialog.Dispose()
                 Exit Sub
             End If
-
-            picImage.Image = System.Drawing.Image.FromFile(_MyImage)
 
             '            RELEASE RESOURCES
             _OpenFileDialog.Dispose()
             _OpenFileDialog = Nothing
+
+            Dim _OldImage As System.Drawing.Image = picImage.Image
+            picImage.Image = System.Drawing.Image.FromFile(_MyImage)
+            If _OldImage IsNot Nothing Then _OldImage.Dispose()
 
         Catch ex As Exception
             ShowError(Err)

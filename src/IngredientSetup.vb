@@ -205,7 +205,7 @@ Public Class IngredientSetup
                 End If
 
                 _strSQL = "INSERT INTO [tblIngredientSetup](IngredientSetupAutoID,ItemMAutoID,ItemDAutoID,SubItemID,ReferenceItemMAutoID,ReferenceSubItemID,IngredientQuantity,UOMID,UnitPrice,AuthenticationSignature,IsDeleted) " & _
-                  "VALUES('" & _IngredientSetupAutoID & "','" & _ItemMAutoID & "','" & _ItemDAutoID & "'," & _SubItemID & ",'" & _ReferenceItemMAutoID & "'," & _ReferenceSubItemID & "," & _IngredientQuantity & "," & _UOMID & "," & _UnitPrice & ",'" & _AuthenticationSignature & "','" & _IsDeleted & "')"
+                  "VALUES('" & _IngredientSetupAutoID & "','" & _ItemMAutoID & "','" & _ItemDAutoID & "'," & _SubItemID & ",'" & _ReferenceItemMAutoID & "'," & _ReferenceSubItemID & "," & _IngredientQuantity.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _UOMID & "," & _UnitPrice.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & _AuthenticationSignature & "','" & _IsDeleted & "')"
             Else
                 _strSQL = "UPDATE [tblIngredientSetup] SET " & _
                         "IngredientSetupAutoID='" & _IngredientSetupAutoID & "'," & _
@@ -214,9 +214,9 @@ Public Class IngredientSetup
                         "SubItemID=" & _SubItemID & "," & _
                         "ReferenceItemMAutoID='" & _ReferenceItemMAutoID & "'," & _
                         "ReferenceSubItemID=" & _ReferenceSubItemID & "," & _
-                        "IngredientQuantity=" & _IngredientQuantity & "," & _
+                        "IngredientQuantity=" & _IngredientQuantity.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
                         "UOMID=" & _UOMID & "," & _
-                        "UnitPrice=" & _UnitPrice & "," & _
+                        "UnitPrice=" & _UnitPrice.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
                         "AuthenticationSignature='" & _AuthenticationSignature & "'," & _
                         "IsDeleted='" & _IsDeleted & "' WHERE IngredientSetupAutoID = '" & _IngredientSetupAutoID & "'"
             End If
@@ -235,12 +235,15 @@ Public Class IngredientSetup
             _strSQL = _strSQL.Replace("varItemDAutoID", sItemAutoID.ToString.Replace("'", "''"))
 
             Dim _Reader As SqlClient.SqlDataReader = LiveLineD20.DLLObjects.DB.LoadDataReader(_strSQL)
-            If _Reader.Read = True Then
-                FoodCost = Val(_Reader.Item("FoodCost")).ToString
-                Favorite = CBool(_Reader.Item("IsFavorite"))
-                ShelfLife = Val(_Reader.Item("ShelfLife")).ToString
-            End If
-            _Reader.Close()
+            Try
+                If _Reader.Read = True Then
+                    FoodCost = Val(_Reader.Item("FoodCost")).ToString
+                    Favorite = CBool(_Reader.Item("IsFavorite"))
+                    ShelfLife = Val(_Reader.Item("ShelfLife")).ToString
+                End If
+            Finally
+                _Reader.Close()
+            End Try
         Catch ex As Exception
             LiveLineD20.LiveLine20Functions.ShowError(Err)
         End Try

@@ -67,6 +67,7 @@ Partial Public Class ItemManagement
             If _ReferenceItemDAutoID <> Nothing Then
                 Dim oItem20 As Items20 = New Items20(10, 10, False)
                 Dim oItemDetails As ItemD = oItem20.GetItemDetails(_ReferenceItemDAutoID)
+                Dim blnFound As Boolean = False
                 If Not oItemDetails Is Nothing Then
                     For Each drv As DataGridViewRow In dgvSearchResult.Rows
                         ' The item is found by name, not by ID, so only the first row with that
@@ -74,13 +75,18 @@ Partial Public Class ItemManagement
                         If drv.Cells("colItemName").Value = oItemDetails.ItemName Then
                             dgvSearchResult.CurrentCell = dgvSearchResult.Item("colItemName", drv.Index)
                             dgvSearchResult.CurrentRow.Selected = True
+                            blnFound = True
                             Exit For
                         End If
                     Next
                 End If
-                ' This runs even if no row matched, and then loads whatever row is current in the
-                ' grid.
-                SetDataToControls()
+                ' The matched row is loaded only if one was found; otherwise the form opens on a
+                ' blank new item.
+                If blnFound Then
+                    SetDataToControls()
+                Else
+                    AddNew(Nothing, Nothing)
+                End If
             Else
                 AddNew(Nothing, Nothing)
             End If

@@ -144,7 +144,7 @@ Partial Public Class ItemManagement
                     Dim ItemAutoID As String = Me.dgvSearchResult.Item("colItemAutoID", Me.dgvSearchResult.CurrentRow.Index).Value.ToString
                     Dim ItemName As String = Me.dgvSearchResult.Item("colItemName", Me.dgvSearchResult.CurrentRow.Index).Value.ToString
 
-                    If ItemAutoID = Nothing And _dtLocations.Rows.Count = 0 Then Exit Sub
+                    If ItemAutoID = Nothing Or _dtLocations.Rows.Count = 0 Then Exit Sub
 
                     Dim objPrompt As New LiveLineD20.ShowChoice("Locations", LiveLineD20.ShowChoice.FORM_MODE.SINGLE, _dtLocations, "LocationAutoID", "LocationTitle", True, True, Nothing, False, Nothing, Nothing)
                     objPrompt.ShowDialog()

@@ -284,8 +284,8 @@ Public Class Items20
                         ' With categories hidden, a group press goes straight to the item list of
                         ' that group.
                         If Not _ShowCategories Then
-                            GetItemPage(ItemPageLevels.ITEM, FilterID, 1)
                             _ItemPageStatus.MyGroupID = -1
+                            GetItemPage(ItemPageLevels.ITEM, FilterID, 1)
                             Exit Sub
                         End If
                         Dim iCompare As Integer = -1
@@ -425,7 +425,7 @@ Public Class Items20
                     _ItemPageStatus.PageNumber = _ItemPageStatus.PreviousPageNumber
                     _ItemPageStatus.FilterID = _ItemPageStatus.PreviousFilterID
                     If _ItemPageStatus.PageLevel = Items20.ItemPageLevels.ITEM Then
-                        GetItemPage(ItemPageLevels.ITEM_CATEGORY, _ItemPageStatus.FilterID, _ItemPageStatus.PageNumber)
+                        GetItemPage(ItemPageLevels.ITEM_CATEGORY, _ItemPageStatus.MyGroupID.ToString, _ItemPageStatus.PageNumber)
                     Else
                         GetItemPage(ItemPageLevels.ITEM, _ItemPageStatus.FilterID, _ItemPageStatus.PageNumber)
                     End If
@@ -618,6 +618,8 @@ Public Class Items20
                 sNextPriceListChangeDateTime = drReturn(0)("EndTime")
                 Return drReturn(0)("PriceListTitleID")
             Else
+                Dim drLater() As DataRow = dtWithTimes.Select("StartTime>'" & MyDateTime & "'", "StartTime")
+                If drLater.Length > 0 Then sNextPriceListChangeDateTime = drLater(0)("StartTime")
                 Return DefaultPriceListID
             End If
         Catch ex As Exception

@@ -160,6 +160,8 @@ Public Class LocalSettings
             ' soft-deleted inserts under this ID.
             _MACAddress = KeyAutoID
         Catch ex As Exception
+            ResetValues()
+            _MACAddress = KeyAutoID
             LiveLine20Functions.ShowError(Err)
         End Try
     End Sub
@@ -233,11 +235,11 @@ Public Class LocalSettings
                 Sql = "INSERT INTO [tblSettingsL](" &
                 "SettingLAutoID,ComputerName,Sound,TouchScreenMode,ShowCategory,QuickPrint,StartUpID,DefaultItemQuantity,DefaultLocationAutoID,MyCheckSum,BrowserPrinting,ClassicSectionAutoID,POSModeID,IsDeleted" &
                 ") VALUES('" &
-                 Replace(_SettingLAutoID, "'", "''") + "','" + Replace(_ComputerName, "'", "''") + "','" + CStr(_Sound) + "','" + CStr(_TouchScreenMode) + "','" + CStr(_ShowCategory) + "','" + CStr(_QuickPrint) + "'," + CStr(_StartUpID) + "," + CStr(_DefaultItemQuantity) + ",'" + _DefaultLocationAutoID + "','" + _MyCheckSum + "','" + CStr(_BrowserPrinting) + "','" + CStr(_ClassicSectionAutoID) + "'," + CStr(_POSModeID) + ",'" + CStr(_IsDeleted) +
+                 Replace(_SettingLAutoID, "'", "''") + "','" + Replace(_ComputerName, "'", "''") + "','" + CStr(_Sound) + "','" + CStr(_TouchScreenMode) + "','" + CStr(_ShowCategory) + "','" + CStr(_QuickPrint) + "'," + CStr(_StartUpID) + "," + _DefaultItemQuantity.ToString(Globalization.CultureInfo.InvariantCulture) + ",'" + _DefaultLocationAutoID + "','" + _MyCheckSum + "','" + CStr(_BrowserPrinting) + "','" + CStr(_ClassicSectionAutoID) + "'," + CStr(_POSModeID) + ",'" + CStr(_IsDeleted) +
                 "')"
             Else
                 Sql = "UPDATE [tblSettingsL] SET " +
-                "SettingLAutoID='" + _SettingLAutoID + "',ComputerName='" + Replace(_ComputerName, "'", "''") + "',Sound='" + CStr(_Sound) + "',TouchScreenMode='" + CStr(_TouchScreenMode) + "',ShowCategory='" + CStr(_ShowCategory) + "',QuickPrint='" + CStr(_QuickPrint) + "',StartUpID=" + CStr(_StartUpID) + ",DefaultItemQuantity=" + CStr(_DefaultItemQuantity) + ",DefaultLocationAutoID='" + _DefaultLocationAutoID + "',MyCheckSum='" + _MyCheckSum + "',BrowserPrinting='" + CStr(_BrowserPrinting) + "',ClassicSectionAutoID='" + _ClassicSectionAutoID + "',POSModeID=" + CStr(_POSModeID) + ",IsDeleted='" + CStr(_IsDeleted) +
+                "SettingLAutoID='" + _SettingLAutoID + "',ComputerName='" + Replace(_ComputerName, "'", "''") + "',Sound='" + CStr(_Sound) + "',TouchScreenMode='" + CStr(_TouchScreenMode) + "',ShowCategory='" + CStr(_ShowCategory) + "',QuickPrint='" + CStr(_QuickPrint) + "',StartUpID=" + CStr(_StartUpID) + ",DefaultItemQuantity=" + _DefaultItemQuantity.ToString(Globalization.CultureInfo.InvariantCulture) + ",DefaultLocationAutoID='" + _DefaultLocationAutoID + "',MyCheckSum='" + _MyCheckSum + "',BrowserPrinting='" + CStr(_BrowserPrinting) + "',ClassicSectionAutoID='" + _ClassicSectionAutoID + "',POSModeID=" + CStr(_POSModeID) + ",IsDeleted='" + CStr(_IsDeleted) +
                 "' WHERE SettingLAutoID = '" + _SettingLAutoID + "'"
             End If
 

@@ -71,6 +71,7 @@ Public Class Location
             End If
         Catch ex As Exception
             LiveLineD20.LiveLine20Functions.ShowError(Err)
+            _LocationAutoID = KeyAutoID
         End Try
     End Sub
     Private Sub SetValues(ByVal _Reader As SqlClient.SqlDataReader)

@@ -203,7 +203,7 @@ Public Class ManagePriceList
                 Exit Sub
             End If
             'Check IF End Time is less than Start Time on same day
-            If DateDiff(DateInterval.Day, Me.dtpExpiryDate.Value, Me.dtpActivationDate.Value) = 0 And DateDiff(DateInterval.Hour, Me.dtpEndTime.Value, Me.dtpStartTime.Value) > 0 Then
+            If DateDiff(DateInterval.Day, Me.dtpExpiryDate.Value, Me.dtpActivationDate.Value) = 0 And String.CompareOrdinal(Format(Me.dtpEndTime.Value, "HH:mm"), Format(Me.dtpStartTime.Value, "HH:mm")) < 0 Then
                 LiveLine20Functions.DisplayStatusMessage("End Time must be greater than Start Time", Me.lblStatus, Color.Red, True)
                 Exit Sub
             End If
@@ -273,7 +273,7 @@ Public Class ManagePriceList
             LiveLine20Functions.UpdateAccessLog(Me.objPriceList.PriceListAutoID, DLLObjects.CurrentUser.UserInfoAutoID, DLLObjects.CurrentUser.LoginInfo.AuthenticationSignature)
 
         Catch ex As System.Exception
-            LiveLine20Functions.ShowError(Err)
+            Throw
         End Try
     End Sub
 

@@ -88,6 +88,7 @@ Public Class PriceList
 
 #Region "Update and Delete Records"
     Public Sub Update()
+        Dim blnInsert As Boolean = False
         Try
             If PriceListAutoID <> Nothing Then
                 PriceListAutoID = PriceListAutoID.ToString.Replace("'", "´")
@@ -102,6 +103,7 @@ Public Class PriceList
             Dim strSQL As String = Nothing
             If PriceListAutoID = Nothing Then
 
+                blnInsert = True
                 PriceListAutoID = Guid.NewGuid.ToString
                 strSQL = "INSERT INTO [tblPriceList](PriceListAutoID,PriceListTitle,ActivationDate,ExpiryDate,StartTime,EndTime,WeekDays,IsDefault,IsForce,IsPause,IsSystemDefined,IsDeleted) VALUES('" & PriceListAutoID & "','" & PriceListTitle & "','" & Format(ActivationDate, "dd-MMM-yyyy HH:mm:ss") & "','" & Format(ExpiryDate, "dd-MMM-yyyy HH:mm:ss") & "','" & Format(StartTime, "dd-MMM-yyyy HH:mm:ss") & "','" & Format(EndTime, "dd-MMM-yyyy HH:mm:ss") & "','" & WeekDays & "','" & IsDefault & "','" & IsForce & "','" & IsPause & "','" & IsSystemDefined & "','" & IsDeleted & "')"
 
@@ -112,7 +114,8 @@ Public Class PriceList
             DB.Execute(strSQL, True)
 
         Catch ex As Exception
-            ShowError(Err)
+            If blnInsert Then PriceListAutoID = Nothing
+            Throw
         End Try
     End Sub
 

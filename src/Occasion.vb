@@ -130,7 +130,7 @@ Public Class Occasion
             Dim cmdText As String = Nothing
             If _OccasionAutoID = Nothing Then
                 _OccasionAutoID = Guid.NewGuid.ToString
-                cmdText = "INSERT INTO [tblOccasion](OccasionAutoID,ContactManagerAutoID,OccasionTypeID,OccasionTitle,OccasionDescription,OccasionDateAndTime,OccasionTime,IsDeleted) VALUES('" & _OccasionAutoID & "','" & _ContactManagerAutoID & "'," & _OccasionTypeID & ",'" & _OccasionTitle & "','" & _OccasionDescription & "','" & Format(_OccasionDateAndTime, "dd-MMM-yyyy HH:mm:ss") & "','" & Format(_OccasionTime, "dd-MMM-yyyy HH:mm:ss") & "','" & _IsDeleted & "')"
+                cmdText = "INSERT INTO [tblOccasion](OccasionAutoID,ContactManagerAutoID,OccasionTypeID,OccasionTitle,OccasionDescription,OccasionDateAndTime,OccasionTime,IsDeleted) VALUES('" & _OccasionAutoID & "','" & _ContactManagerAutoID & "'," & _OccasionTypeID & ",'" & _OccasionTitle & "','" & _OccasionDescription & "','" & _OccasionDateAndTime.ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "','" & _OccasionTime.ToString("dd-MMM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "','" & _IsDeleted & "')"
             Else
                 cmdText = "UPDATE [tblOccasion]" & " SET OccasionAutoID='" & _OccasionAutoID & "',ContactManagerAutoID='" & _ContactManagerAutoID & "',OccasionTypeID=" & _OccasionTypeID & ",OccasionTitle='" & _OccasionTitle & "',OccasionDescription='" & _OccasionDescription & "',OccasionDateAndTime='" & Format(_OccasionDateAndTime, "dd-MMM-yyyy HH:mm:ss") & "',OccasionTime='" & Format(_OccasionTime, "HH:mm:ss") & "',IsDeleted='" & _IsDeleted & "' WHERE OccasionAutoID = '" & _OccasionAutoID & "'"
             End If

@@ -130,7 +130,7 @@ Public Class PriceList
         Dim _Return As Integer
         Try
             Dim _Rows As DataRow()
-            Dim dtTable As DataTable = DB.ExecuteQuery("SELECT * FROM tblPriceList WHERE ('" & Now.ToString("HH:mm") & "' BETWEEN Convert(varchar,StartTime,8) AND Convert(varchar,EndTime,8)) AND ExpiryDate>'" & Format(Date.Now, "dd MMM yyyy") & "' AND IsDeleted=0", True)
+            Dim dtTable As DataTable = DB.ExecuteQuery("SELECT * FROM tblPriceList WHERE ('" & Now.ToString("HH:mm") & "' BETWEEN Convert(varchar,StartTime,8) AND Convert(varchar,EndTime,8)) AND ExpiryDate>'" & Format(Date.Now, "dd MMM yyyy") & "' AND ActivationDate<='" & Format(Date.Now, "dd MMM yyyy HH:mm:ss") & "' AND IsDeleted=0", True)
             Dim ForceRows() As DataRow = dtTable.Select("IsForce=1 AND IsPause=0")
             If ForceRows.Length > 0 Then
                 If ForceRows(0).Item("WeekDays").ToString.Substring(Date.Now.DayOfWeek, 1) <> 0 Then
@@ -145,12 +145,11 @@ Public Class PriceList
                     _Return = Val(_Rows(0).Item("PriceListTitleID").ToString)
                     Exit Try
                 End If
-            Else
-                Dim DefaultRows() As DataRow = dtTable.Select("IsDefault=1")
-                If DefaultRows.Length > 0 Then
-                    _Return = Val(DefaultRows(0).Item("PriceListTitleID").ToString)
-                    Exit Try
-                End If
+            End If
+            Dim DefaultRows() As DataRow = dtTable.Select("IsDefault=1")
+            If DefaultRows.Length > 0 Then
+                _Return = Val(DefaultRows(0).Item("PriceListTitleID").ToString)
+                Exit Try
             End If
 
         Catch ex As Exception

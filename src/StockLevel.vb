@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports LiveLineD20
 Imports LiveLineD20.LiveLine20Functions
 
@@ -411,6 +412,7 @@ Public Class StockLevel
     Public Sub Update(Optional ByVal NewKeyID As String = Nothing)
 
         Dim strSQL As String
+        Dim blnInsert As Boolean = False
         Try
             ' These assignments swap quotes for ´ in the fields themselves before the SQL is
             ' built, so values set through properties after loading are changed on this object
@@ -426,6 +428,7 @@ Public Class StockLevel
             strSQL = Nothing
             ' An empty key means insert. With no NewKeyID, a new GUID string becomes the key.
             If _StockLevelAutoID = Nothing Then
+                blnInsert = True
                 If NewKeyID = Nothing Then
                     _StockLevelAutoID = Guid.NewGuid.ToString
                 Else
@@ -437,18 +440,27 @@ Public Class StockLevel
                 ' dd-MMM-yyyy HH:mm:ss with the month abbreviation. Numbers are concatenated
                 ' without quotes.
                 strSQL = "INSERT INTO [tblStockLevel](StockLevelAutoID,ItemDAutoID,ItemMAutoID,ItemName,ItemCategoryID,ItemGroupID,ItemSubGroupID,SubItemID,DepartmentAutoID,OpeningBalance,ReorderLevel,BufferLevel,MaximumLevel,MinimumLevel,ClosingBalance,IsAvailable,LastUpdatedDate,RackReference,LastAuditDate,YearID,UserAutoID,IsDeleted) " & _
-                                                         "VALUES('" & _StockLevelAutoID & "','" & _ItemDAutoID & "','" & _ItemMAutoID & "','" & _ItemName & "'," & _ItemCategoryID & "," & _ItemGroupID & "," & _ItemSubGroupID & "," & _SubItemID & ",'" & _DepartmentAutoID & "'," & _OpeningBalance & "," & _ReorderLevel & "," & _BufferLevel & "," & _MaximumLevel & "," & _MinimumLevel & "," & _ClosingBalance & ",'" & _IsAvailable & "','" & Format(_LastUpdatedDate, "dd-MMM-yyyy HH:mm:ss") & "','" & _RackReference & "','" & Format(_LastAuditDate, "dd-MMM-yyyy HH:mm:ss") & "','" & _YearID & "','" & _UserAutoID & "','" & _IsDeleted & "')"
+                                                         "VALUES('" & _StockLevelAutoID & "','" & _ItemDAutoID & "','" & _ItemMAutoID & "','" & _ItemName & "'," & _ItemCategoryID & "," & _ItemGroupID & "," & _ItemSubGroupID & "," & _SubItemID & ",'" & _DepartmentAutoID & "'," & SqlNum(_OpeningBalance) & "," & SqlNum(_ReorderLevel) & "," & SqlNum(_BufferLevel) & "," & SqlNum(_MaximumLevel) & "," & SqlNum(_MinimumLevel) & "," & SqlNum(_ClosingBalance) & ",'" & _IsAvailable & "','" & SqlDate(_LastUpdatedDate) & "','" & _RackReference & "','" & SqlDate(_LastAuditDate) & "','" & _YearID & "','" & _UserAutoID & "','" & _IsDeleted & "')"
             Else
                 ' The row is matched on the existing key, and the key column is set to the same
                 ' value. If no row has this key, nothing is updated and no insert follows.
-                strSQL = "UPDATE [tblStockLevel] SET StockLevelAutoID='" & _StockLevelAutoID & "',ItemDAutoID='" & _ItemDAutoID & "',ItemMAutoID='" & _ItemMAutoID & "',ItemName='" & _ItemName & "',ItemCategoryID=" & _ItemCategoryID & ",ItemGroupID=" & _ItemGroupID & ",ItemSubGroupID=" & _ItemSubGroupID & ",SubItemID=" & _SubItemID & ",DepartmentAutoID='" & _DepartmentAutoID & "',OpeningBalance=" & _OpeningBalance & ",ReorderLevel=" & _ReorderLevel & ",BufferLevel=" & _BufferLevel & ",MaximumLevel=" & _MaximumLevel & ",MinimumLevel=" & _MinimumLevel & ",ClosingBalance=" & _ClosingBalance & ",IsAvailable='" & _IsAvailable & "',LastUpdatedDate='" & Format(_LastUpdatedDate, "dd-MMM-yyyy HH:mm:ss") & "',RackReference='" & _RackReference & "',LastAuditDate='" & Format(_LastAuditDate, "dd-MMM-yyyy HH:mm:ss") & "',YearID='" & _YearID & "',UserAutoID='" & _UserAutoID & "',IsDeleted='" & _IsDeleted & "' WHERE StockLevelAutoID = '" & _StockLevelAutoID & "'"
+                strSQL = "UPDATE [tblStockLevel] SET StockLevelAutoID='" & _StockLevelAutoID & "',ItemDAutoID='" & _ItemDAutoID & "',ItemMAutoID='" & _ItemMAutoID & "',ItemName='" & _ItemName & "',ItemCategoryID=" & _ItemCategoryID & ",ItemGroupID=" & _ItemGroupID & ",ItemSubGroupID=" & _ItemSubGroupID & ",SubItemID=" & _SubItemID & ",DepartmentAutoID='" & _DepartmentAutoID & "',OpeningBalance=" & SqlNum(_OpeningBalance) & ",ReorderLevel=" & SqlNum(_ReorderLevel) & ",BufferLevel=" & SqlNum(_BufferLevel) & ",MaximumLevel=" & SqlNum(_MaximumLevel) & ",MinimumLevel=" & SqlNum(_MinimumLevel) & ",ClosingBalance=" & SqlNum(_ClosingBalance) & ",IsAvailable='" & _IsAvailable & "',LastUpdatedDate='" & SqlDate(_LastUpdatedDate) & "',RackReference='" & _RackReference & "',LastAuditDate='" & SqlDate(_LastAuditDate) & "',YearID='" & _YearID & "',UserAutoID='" & _UserAutoID & "',IsDeleted='" & _IsDeleted & "' WHERE StockLevelAutoID = '" & _StockLevelAutoID & "'"
             End If
             DLLObjects.DB.Execute(strSQL, True)
         Catch ex As Exception
+            If blnInsert Then _StockLevelAutoID = Nothing
             ShowError(Err)
         End Try
 
     End Sub
+
+    Private Shared Function SqlNum(ByVal Value As Double) As String
+        Return Value.ToString(CultureInfo.InvariantCulture)
+    End Function
+
+    Private Shared Function SqlDate(ByVal Value As Date) As String
+        Return Value.ToString("dd-MMM-yyyy HH:mm:ss", CultureInfo.InvariantCulture)
+    End Function
 
     ''' <summary>
     ''' Mark a row as deleted

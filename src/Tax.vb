@@ -142,9 +142,9 @@ Public Class Tax
             If _TaxAutoID = Nothing Then
                 _TaxAutoID = Guid.NewGuid.ToString
                 ' Booleans are written as 'True' or 'False', which SQL Server converts to bit.
-                QueryStr = "INSERT INTO [ST_Tax](TaxAutoID,TaxID,TaxGroupID,TaxTitle,TaxValue,IsDeleted) VALUES('" & _TaxAutoID & "'," & _TaxID & "," & _TaxGroupID & ",'" & _TaxTitle & "'," & _TaxValue & ",'" & _IsDeleted & "')"
+                QueryStr = "INSERT INTO [ST_Tax](TaxAutoID,TaxID,TaxGroupID,TaxTitle,TaxValue,IsDeleted) VALUES('" & _TaxAutoID & "'," & _TaxID & "," & _TaxGroupID & ",'" & _TaxTitle & "'," & _TaxValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & _IsDeleted & "')"
             Else
-                QueryStr = "UPDATE [ST_Tax] SET TaxAutoID='" & _TaxAutoID & "',TaxID=" & _TaxID & ",TaxGroupID=" & _TaxGroupID & ",TaxTitle='" & _TaxTitle & "',TaxValue=" & _TaxValue & ",IsDeleted='" & _IsDeleted & "' WHERE TaxAutoID = '" & _TaxAutoID & "'"
+                QueryStr = "UPDATE [ST_Tax] SET TaxAutoID='" & _TaxAutoID & "',TaxID=" & _TaxID & ",TaxGroupID=" & _TaxGroupID & ",TaxTitle='" & _TaxTitle & "',TaxValue=" & _TaxValue.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",IsDeleted='" & _IsDeleted & "' WHERE TaxAutoID = '" & _TaxAutoID & "'"
             End If
 
             DB.Execute(QueryStr, True)

@@ -167,11 +167,11 @@ Public Class UOM
             ' The insert leaves UOMID out, so its value comes from the database, not from this
             ' object.
             If _UOMID = -1 Then
-                QueryStr = "INSERT INTO [ST_UOM](UOMTitle,UOMType,UOMParentTitle,ConversionRatio,IsDefault,IsAvailable,IsDeleted) VALUES('" & _UOMTitle & "','" & _UOMType & "','" & _UOMParentTitle & "'," & _ConversionRatio & ",'" & _IsDefault & "','" & _IsAvailable & "','" & _IsDeleted & "')"
+                QueryStr = "INSERT INTO [ST_UOM](UOMTitle,UOMType,UOMParentTitle,ConversionRatio,IsDefault,IsAvailable,IsDeleted) VALUES('" & _UOMTitle & "','" & _UOMType & "','" & _UOMParentTitle & "'," & _ConversionRatio.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & _IsDefault & "','" & _IsAvailable & "','" & _IsDeleted & "')"
             Else
                 ' Booleans are written as 'True' or 'False', which SQL Server converts to bit. The
                 ' update matches on UOMID, so an ID with no row changes nothing.
-                QueryStr = "UPDATE [ST_UOM] SET UOMTitle='" & _UOMTitle & "',UOMType='" & _UOMType & "',UOMParentTitle='" & _UOMParentTitle & "',ConversionRatio=" & _ConversionRatio & ",IsDefault='" & _IsDefault & "',IsAvailable='" & _IsAvailable & "',IsDeleted='" & _IsDeleted & "' WHERE UOMID = " & _UOMID & ""
+                QueryStr = "UPDATE [ST_UOM] SET UOMTitle='" & _UOMTitle & "',UOMType='" & _UOMType & "',UOMParentTitle='" & _UOMParentTitle & "',ConversionRatio=" & _ConversionRatio.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",IsDefault='" & _IsDefault & "',IsAvailable='" & _IsAvailable & "',IsDeleted='" & _IsDeleted & "' WHERE UOMID = " & _UOMID & ""
             End If
 
             DB.Execute(QueryStr, True)

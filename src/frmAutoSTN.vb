@@ -271,8 +271,8 @@ Public Class frmAutoSTN
                 End If
             End If
         Catch ex As Exception
-            ' Errors here are dropped without a message.
-            Exit Sub
+            ' Errors here are shown to the user.
+            ShowError(Err)
         End Try
     End Sub
 #End Region

@@ -101,6 +101,7 @@ Public Class Location
         End Try
     End Sub
     Public Sub Update()
+        Dim blnInsert As Boolean = False
         Try
             If _LocationAutoID <> vbNullString Then _LocationAutoID = _LocationAutoID.ToString.Replace("'", "´")
             If _LocationType <> vbNullString Then _LocationType = _LocationType.ToString.Replace("'", "´")
@@ -110,6 +111,7 @@ Public Class Location
             Dim _strSQL As String = Nothing
 
             If _LocationAutoID = vbNullString Then
+                blnInsert = True
                 _LocationAutoID = System.Guid.NewGuid.ToString
                 _strSQL = "INSERT INTO [tblLocation](LocationAutoID,LocationType,LocationCategoryID,LocationTitle,Description,IsDeleted) VALUES('" & _LocationAutoID & "','" & _LocationType & "'," & _LocationCategoryID & ",'" & _LocationTitle & "','" & _Description & "','" & _IsDeleted & "')"
             Else
@@ -123,7 +125,8 @@ Public Class Location
             End If
             LiveLineD20.DLLObjects.DB.Execute(_strSQL, True)
         Catch ex As Exception
-            LiveLineD20.LiveLine20Functions.ShowError(Err)
+            If blnInsert Then _LocationAutoID = Nothing
+            Throw
         End Try
     End Sub
     Public Sub Delete(ByVal KeyAutoID As String)

@@ -231,7 +231,7 @@ Public Class frmLocationDetails
             _Location.Description = txtDescription.Text.Trim.ToString
             _Location.Update()
         Catch ex As Exception
-            ShowError(Err)
+            Throw
         End Try
     End Sub
 
@@ -340,7 +340,7 @@ Public Class frmLocationDetails
             ' The search text goes into LIKE as typed, so it matches exactly unless the user adds
             ' wildcards. Exactly one match is taken directly; zero or several matches open the
             ' chooser.
-            drLocationCategory = dtLocationCategory.Select("PromptTag LIKE '" + txtSearchCategory.Text.Trim + "' ")
+            drLocationCategory = dtLocationCategory.Select("PromptTag LIKE '" + Replace(txtSearchCategory.Text.Trim, "'", "''") + "' ")
             If drLocationCategory.Length = 1 Then
                 lblLocationCategory.Tag = drLocationCategory(0)("PromptValue").ToString()
                 lblLocationCategory.Text = drLocationCategory(0)("PromptTag").ToString()

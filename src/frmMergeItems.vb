@@ -114,17 +114,17 @@ Public Class frmMergeItems
             ' to the target first, then the source's stock levels and detail row are deleted, so
             ' no moved line points at a deleted item.
             _MySQL = "UPDATE tblInvoice30 SET InvoiceGroupID=" & StockW(0)("InvoiceGroupID").ToString & ",ItemCategoryID=" & StockW(0)("ItemCategoryID").ToString & ",ItemGroupID=" & StockW(0)("ItemGroupID").ToString &
-                ",ItemSubGroupID=" & StockW(0)("ItemSubGroupID").ToString & ",ItemAutoID='" & QuoteText(StockW(0)("ItemMAutoID")) & "',ItemDAutoID='" & QuoteText(StockW(0)("ItemDAutoID")) & "',FullItemName='" & QuoteText(StockW(0)("FullItemName")) & "',ItemCode='" & QuoteText(StockW(0)("ItemCode")) & "' WHERE ItemAutoID='" & QuoteText(StockD(0)("ItemMAutoID")) & "' AND SubItemID='" & QuoteText(StockD(0)("SubItemID")) & "';"
+                ",ItemSubGroupID=" & StockW(0)("ItemSubGroupID").ToString & ",ItemAutoID='" & QuoteText(StockW(0)("ItemMAutoID")) & "',ItemDAutoID='" & QuoteText(StockW(0)("ItemDAutoID")) & "',SubItemID='" & QuoteText(StockW(0)("SubItemID")) & "',FullItemName='" & QuoteText(StockW(0)("FullItemName")) & "',ItemCode='" & QuoteText(StockW(0)("ItemCode")) & "' WHERE ItemAutoID='" & QuoteText(StockD(0)("ItemMAutoID")) & "' AND SubItemID='" & QuoteText(StockD(0)("SubItemID")) & "';"
             MAuditBuilder.Append(_MySQL)
 
             ' Purchase and transfer lines match on ItemMAutoID, but invoice lines match on
             ' ItemAutoID. Both use the source's SubItemID.
             _MySQL = "UPDATE tblPurchaseD SET ItemCategoryID=" & StockW(0)("ItemCategoryID").ToString & ",ItemGroupID=" & StockW(0)("ItemGroupID").ToString &
-                ",ItemSubGroupID=" & StockW(0)("ItemSubGroupID").ToString & ",ItemMAutoID='" & QuoteText(StockW(0)("ItemMAutoID")) & "',ItemDAutoID='" & QuoteText(StockW(0)("ItemDAutoID")) & "',ItemName='" & QuoteText(StockW(0)("FullItemName")) & "' WHERE ItemMAutoID='" & QuoteText(StockD(0)("ItemMAutoID")) & "' AND SubItemID='" & QuoteText(StockD(0)("SubItemID")) & "';"
+                ",ItemSubGroupID=" & StockW(0)("ItemSubGroupID").ToString & ",ItemMAutoID='" & QuoteText(StockW(0)("ItemMAutoID")) & "',ItemDAutoID='" & QuoteText(StockW(0)("ItemDAutoID")) & "',SubItemID='" & QuoteText(StockW(0)("SubItemID")) & "',ItemName='" & QuoteText(StockW(0)("FullItemName")) & "' WHERE ItemMAutoID='" & QuoteText(StockD(0)("ItemMAutoID")) & "' AND SubItemID='" & QuoteText(StockD(0)("SubItemID")) & "';"
             MAuditBuilder.Append(_MySQL)
 
             _MySQL = "UPDATE tblStockTransactionD SET ItemCategoryID=" & StockW(0)("ItemCategoryID").ToString & ",ItemGroupID=" & StockW(0)("ItemGroupID").ToString &
-                ",ItemSubGroupID=" & StockW(0)("ItemSubGroupID").ToString & ",ItemMAutoID='" & QuoteText(StockW(0)("ItemMAutoID")) & "',ItemDAutoID='" & QuoteText(StockW(0)("ItemDAutoID")) & "' WHERE ItemMAutoID='" & QuoteText(StockD(0)("ItemMAutoID")) & "' AND SubItemID='" & QuoteText(StockD(0)("SubItemID")) & "';"
+                ",ItemSubGroupID=" & StockW(0)("ItemSubGroupID").ToString & ",ItemMAutoID='" & QuoteText(StockW(0)("ItemMAutoID")) & "',ItemDAutoID='" & QuoteText(StockW(0)("ItemDAutoID")) & "',SubItemID='" & QuoteText(StockW(0)("SubItemID")) & "' WHERE ItemMAutoID='" & QuoteText(StockD(0)("ItemMAutoID")) & "' AND SubItemID='" & QuoteText(StockD(0)("SubItemID")) & "';"
             MAuditBuilder.Append(_MySQL)
 
             _MySQL = "DELETE FROM tblStockLevel WHERE ItemDAutoID='" & QuoteText(StockD(0)("ItemDAutoID")) & "';"

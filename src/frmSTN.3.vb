@@ -41,11 +41,13 @@ Partial Public Class frmSTN
             End If
             Dim dQty As Double = 0
             Dim aItems() As DataRow = _Items.Select("ItemAutoID='" & lblItemName.Tag & "'")
-            ' Available stock is the first row of the source/destination grid plus this item's
-            ' quantity on lines with TransactionNumber 0, which are lines not yet in the database.
+            ' Available stock is the first row of the source/destination grid plus, except in
+            ' Append mode, this item's quantity on lines with TransactionNumber 0, which are lines
+            ' not yet in the database.
             ' A missing item or an empty grid throws and ends in ShowError.
             dQty = Val(dgvSTN.DataSource.Compute("SUM(TransactionQuantity)", _
                                                  "ItemMAutoID='" & aItems(0)("ItemMAutoID") & "' AND SubItemID=" & aItems(0)("SubItemID") & " AND TransactionNumber=0").ToString)
+            If lblSTNItemMode.Tag = STNItemMode.Append Then dQty = 0
             If Not chkAllowNegativeStock.Checked = True Then
                 If dgvSourceDestinationClosingStock.Item("colClosingStock", 0).Value + dQty < Val(Me.txtQuantity.Text.Trim.ToString) Then
                     DisplayStatusMessage("Insufficient or Out Of Stock", lblStatus, Color.Red, True)
@@ -154,7 +156,7 @@ Partial Public Class frmSTN
                 ' If this number and type already exist in the database, the stored date and time
                 ' are kept, cut to minutes, and _MySTNDate follows them. A new note gets the STN
                 ' date with the current time of day.
-                If DB.GetRowCount("tblStockTransactionM", "TransactionNumber=" & _STNNumber & " AND TransactionTypeID=" & lblStocktransferNote.Tag & "") > 0 Then
+                If DB.GetRowCount("tblStockTransactionM", "TransactionNumber=" & _STNNumber & " AND TransactionTypeID=" & lblStocktransferNote.Tag & " AND IsDeleted=0") > 0 Then
                     .Item("TransactionDateTime") = Format(.Item("TransactionDateTime"), "dd MMM yyyy HH:mm")
                     _MySTNDate = .Item("TransactionDateTime")
                 Else

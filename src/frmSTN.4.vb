@@ -394,8 +394,9 @@ Partial Public Class frmSTN
             Dim DR As SqlDataReader = DB.LoadDataReader("SELECT MAX(TransactionNumber) AS TransactionNumber FROM tblStockTransactionM WHERE IsDeleted=0 AND TransactionTypeID=" & lblStocktransferNote.Tag & " AND SourceAutoID='" & MyLocation.LocationAutoID & "'")
             If DR.Read = True Then
                 ' With no earlier note of this type for this location, MAX returns NULL.
-                ' _STNNumber then keeps whatever value it already held.
+                ' _STNNumber is then set to 0 so a new note is shown.
                 If IsDBNull(DR("TransactionNumber")) Then
+                    _STNNumber = 0
                 Else
                     _STNNumber = DR("TransactionNumber")
                 End If

@@ -84,7 +84,7 @@ Partial Class frmSetting
         Me.txtReportMailID.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtReportMailID.Font = New System.Drawing.Font("Arial Narrow", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtReportMailID.Location = New System.Drawing.Point(154, 196)
-        Me.txtReportMailID.MaxLength = 20
+        Me.txtReportMailID.MaxLength = 200
         Me.txtReportMailID.Name = "txtReportMailID"
         Me.txtReportMailID.Size = New System.Drawing.Size(314, 25)
         Me.txtReportMailID.TabIndex = 8

@@ -123,9 +123,10 @@ Public Class frmStockAnalysisReport
                 cmbLocation.Enabled = True
             Else
                 cmbLocation.Enabled = False
-                ' A statement needs a location, so clearing the location also clears the
-                ' statement.
+                ' A statement or an item ledger needs a location, so clearing the location also
+                ' clears both.
                 chkStatement.Checked = False
+                chkItemLedger.Checked = False
             End If
         Catch ex As Exception : ShowError(Err)
         End Try

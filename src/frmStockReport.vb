@@ -131,7 +131,7 @@ Public Class frmStockReport
         Dim sItemMAutoID As String = Nothing
         Dim iSubItemID As Integer = -1
         Dim sLocationAutoID As String = Nothing
-        Dim sTitle As String = "Stock Transfer Note @ " & MyLocation.LocationTitle
+        Dim sTitle As String = "Stock Transfer Note @ " & _Location.LocationTitle
         ' The filter line shows only the date range; the other chosen filters do not appear in it.
         Dim sFilters As String = "Between " & lblFromDate.Text & " - " & lblToDate.Text & vbNewLine
         Try
@@ -149,8 +149,14 @@ Public Class frmStockReport
             End If
             If chkItemName.Checked Then
                 Dim dGetRows As DataRow() = dtItems.Select("ItemAutoID='" & cmbItemName.SelectedValue & "'")
-                sItemMAutoID = dGetRows(0)("ItemMAutoID")
-                iSubItemID = dGetRows(0)("SubItemID")
+                If dGetRows.Length > 0 Then
+                    sItemMAutoID = dGetRows(0)("ItemMAutoID")
+                    iSubItemID = dGetRows(0)("SubItemID")
+                Else
+                    Dim drvItem As DataRowView = CType(cmbItemName.SelectedItem, DataRowView)
+                    sItemMAutoID = drvItem("ItemMAutoID")
+                    iSubItemID = drvItem("SubItemID")
+                End If
             End If
             If chkLocation.Checked Then
                 sLocationAutoID = cmbDestination.SelectedValue

@@ -216,7 +216,7 @@ Partial Public Class frmPurchase
         Try
             If e.KeyCode = Keys.Enter Then
 
-                Dim dr() As DataRow = objBuffer.GetSuppliers.Select("Mobile LIKE '%" & txtSearchSupplier.Text.Trim.ToString & "%' OR ContactTitle LIKE '%" & txtSearchSupplier.Text.Trim.ToString & "%'")
+                Dim dr() As DataRow = objBuffer.GetSuppliers.Select("Mobile LIKE '%" & txtSearchSupplier.Text.Trim.ToString.Replace("'", "''") & "%' OR ContactTitle LIKE '%" & txtSearchSupplier.Text.Trim.ToString.Replace("'", "''") & "%'")
 
                 ' Only an exact single match is filled in directly. Zero or several matches open
                 ' the picker, pre-filled with the typed text.
@@ -307,7 +307,7 @@ Partial Public Class frmPurchase
             If lblReferenceType.Tag = REFERENCE_TYPE.INVOICE Then
                 If dtChallanItems.Rows.Count > 0 Then
 
-                    Dim ChallanItemsRows() As DataRow = dtChallanItems.Select("ItemName LIKE '%" & txtSearchItem.Text.Trim.ToString & "%' OR ItemCode LIKE '%" & txtSearchItem.Text.Trim.ToString & "%'")
+                    Dim ChallanItemsRows() As DataRow = dtChallanItems.Select("ItemName LIKE '%" & txtSearchItem.Text.Trim.ToString.Replace("'", "''") & "%' OR ItemCode LIKE '%" & txtSearchItem.Text.Trim.ToString.Replace("'", "''") & "%'")
                     If ChallanItemsRows.Length = 1 Then
                         MyItemInfo.AutoID = ChallanItemsRows(0)("ItemAutoID").ToString
                         MyItemInfo.Title = ChallanItemsRows(0)("FullItemName").ToString
@@ -319,7 +319,7 @@ Partial Public Class frmPurchase
                     End If
                 End If
             Else
-                Dim ChallanItemsRows() As DataRow = _PurchaseItemsDataTable.Select("ItemName LIKE '%" & txtSearchItem.Text.Trim.ToString & "%' OR ItemCode LIKE '%" & txtSearchItem.Text.Trim.ToString & "%'")
+                Dim ChallanItemsRows() As DataRow = _PurchaseItemsDataTable.Select("ItemName LIKE '%" & txtSearchItem.Text.Trim.ToString.Replace("'", "''") & "%' OR ItemCode LIKE '%" & txtSearchItem.Text.Trim.ToString.Replace("'", "''") & "%'")
                 If ChallanItemsRows.Length = 1 Then
                     MyItemInfo.AutoID = ChallanItemsRows(0)("ItemAutoID").ToString
                     MyItemInfo.Title = ChallanItemsRows(0)("FullItemName").ToString

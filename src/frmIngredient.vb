@@ -266,7 +266,7 @@ Public Class frmIngredient
             Dim RowsItem As DataRow = GetItemRow(lblSearchItem.Tag)
             ' Val reads only the leading number of the label, so "70%" is stored as 70 and "-" as
             ' 0. chkFavorite.Checked is written as the text True or False.
-            Dim Query As String = "UPDATE [tblItemD] SET FoodCost=" & FoodCost & ",IsFavorite='" & chkFavorite.Checked & "',ShelfLife=" & Val(txtShelfLife.Text.Trim()) & ", Margin=" & Val(lblMarginValue.Text) & ",Amount=" & Val(lblSaleValue.Text) & ",IsDeleted=0  WHERE ItemMAutoID = '" & RowsItem!ItemMAutoID & "' AND SubItemID=" & RowsItem!SubItemID & ""
+            Dim Query As String = "UPDATE [tblItemD] SET FoodCost=" & FoodCost.ToString(Globalization.CultureInfo.InvariantCulture) & ",IsFavorite='" & chkFavorite.Checked & "',ShelfLife=" & Val(txtShelfLife.Text.Trim()).ToString(Globalization.CultureInfo.InvariantCulture) & ", Margin=" & Val(lblMarginValue.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ",Amount=" & Val(lblSaleValue.Text).ToString(Globalization.CultureInfo.InvariantCulture) & ",IsDeleted=0  WHERE ItemMAutoID = '" & RowsItem!ItemMAutoID & "' AND SubItemID=" & RowsItem!SubItemID & ""
             DB.Execute(Query, True)
             ' The fallback cost is written back to the box, so the screen shows what was saved.
             txtFoodCost.Text = FoodCost

@@ -437,7 +437,7 @@ Public Class frmStockAudit
 
                         End With
                         _StockAudit.UpdateRow("tblStockTransactionD", mRow, False)
-                        DB.ExecuteQuery("UPDATE tblStockLevel SET LastAuditDate='" & Format(_AuditDateTime, "dd MMM yyyy HH:mm") & "' WHERE ItemMAutoID='" & row.Cells("colItemMAutoID").Value.ToString & "' AND SubItemID=" & row.Cells("colSubItemID").Value & " AND DepartmentAutoID='" & _Location.LocationAutoID & "'", True)
+                        DB.ExecuteQuery("UPDATE tblStockLevel SET LastAuditDate='" & _AuditDateTime.ToString("dd MMM yyyy HH:mm", Globalization.CultureInfo.InvariantCulture) & "' WHERE ItemMAutoID='" & row.Cells("colItemMAutoID").Value.ToString & "' AND SubItemID=" & row.Cells("colSubItemID").Value & " AND DepartmentAutoID='" & _Location.LocationAutoID & "'", True)
                     End If
                 Next
                 With mRowM
@@ -491,7 +491,7 @@ Public Class frmStockAudit
 
                         End With
                         _StockAudit.UpdateRow("tblStockTransactionD", mRow, False)
-                        DB.ExecuteQuery("UPDATE tblStockLevel SET LastAuditDate='" & Format(_AuditDateTime, "dd MMM yyyy HH:mm") & "' WHERE ItemMAutoID='" & row.Cells("colItemMAutoID").Value.ToString & "' AND SubItemID=" & row.Cells("colSubItemID").Value & " AND DepartmentAutoID='" & _Location.LocationAutoID & "'", True)
+                        DB.ExecuteQuery("UPDATE tblStockLevel SET LastAuditDate='" & _AuditDateTime.ToString("dd MMM yyyy HH:mm", Globalization.CultureInfo.InvariantCulture) & "' WHERE ItemMAutoID='" & row.Cells("colItemMAutoID").Value.ToString & "' AND SubItemID=" & row.Cells("colSubItemID").Value & " AND DepartmentAutoID='" & _Location.LocationAutoID & "'", True)
                     End If
                 Next
                 With mRowM
@@ -540,7 +540,7 @@ Public Class frmStockAudit
 
                         End With
                         _StockAudit.UpdateRow("tblStockTransactionD", mRow, False)
-                        DB.ExecuteQuery("UPDATE tblStockLevel SET LastAuditDate='" & Format(_AuditDateTime, "dd MMM yyyy HH:mm") & "' WHERE ItemMAutoID='" & row.Cells("colItemMAutoID").Value.ToString & "' AND SubItemID=" & row.Cells("colSubItemID").Value & " AND DepartmentAutoID='" & _Location.LocationAutoID & "'", True)
+                        DB.ExecuteQuery("UPDATE tblStockLevel SET LastAuditDate='" & _AuditDateTime.ToString("dd MMM yyyy HH:mm", Globalization.CultureInfo.InvariantCulture) & "' WHERE ItemMAutoID='" & row.Cells("colItemMAutoID").Value.ToString & "' AND SubItemID=" & row.Cells("colSubItemID").Value & " AND DepartmentAutoID='" & _Location.LocationAutoID & "'", True)
                     End If
                 Next
                 With mRowM
@@ -569,7 +569,7 @@ Public Class frmStockAudit
 
                     ' All audit rows are collected into one SQL batch and run together below.
                     ' Single quotes in item names are doubled.
-                    _MySQL = "INSERT INTO [tblStockAudit](StockAuditAutoID,BatchAutoID,DestinationAutoID,SourceAutoID,ItemMAutoID,SubItemID,ItemName,ItemCategoryID,ItemGroupID,ItemSubGroupID,StockAuditDate,ClosingBalance,Usages,PhysicalStock,Consumption,Scrap,Suspense,CompanyID,LocationID,UserAutoID,IsDeleted)VALUES('" & Guid.NewGuid.ToString & "','" & BatchAutoID & "','0','" & _Location.LocationAutoID & "','" & _Row("ItemMAutoID").ToString & "'," & _Row("SubItemID") & ",'" & _Row("FullItemName").ToString.Replace("'", "''") & "'," & _Row("ItemCategoryID").ToString & "," & _Row("ItemGroupID").ToString & "," & _Row("ItemSubGroupID").ToString & ",'" & Format(_AuditDateTime, "dd MMM yyyy HH:mm") & "'," & Val(row.Cells("colClosingBalance").Value.ToString) & "," & Val(row.Cells("colUsages").Value.ToString) & "," & Val(row.Cells("colPhysicalStock").Value.ToString) & "," & Val(row.Cells("colConsumption").Value.ToString) & "," & Val(row.Cells("colScrap").Value.ToString) & "," & Val(row.Cells("colSuspense").Value.ToString) & ",'" & CurrentUser.OrganizationID & "','" & CurrentUser.LocationID & "','" & CurrentUser.UserInfoAutoID & "',0);"
+                    _MySQL = "INSERT INTO [tblStockAudit](StockAuditAutoID,BatchAutoID,DestinationAutoID,SourceAutoID,ItemMAutoID,SubItemID,ItemName,ItemCategoryID,ItemGroupID,ItemSubGroupID,StockAuditDate,ClosingBalance,Usages,PhysicalStock,Consumption,Scrap,Suspense,CompanyID,LocationID,UserAutoID,IsDeleted)VALUES('" & Guid.NewGuid.ToString & "','" & BatchAutoID & "','0','" & _Location.LocationAutoID & "','" & _Row("ItemMAutoID").ToString & "'," & _Row("SubItemID") & ",'" & _Row("FullItemName").ToString.Replace("'", "''") & "'," & _Row("ItemCategoryID").ToString & "," & _Row("ItemGroupID").ToString & "," & _Row("ItemSubGroupID").ToString & ",'" & _AuditDateTime.ToString("dd MMM yyyy HH:mm", Globalization.CultureInfo.InvariantCulture) & "'," & Val(row.Cells("colClosingBalance").Value.ToString).ToString(Globalization.CultureInfo.InvariantCulture) & "," & Val(row.Cells("colUsages").Value.ToString).ToString(Globalization.CultureInfo.InvariantCulture) & "," & Val(row.Cells("colPhysicalStock").Value.ToString).ToString(Globalization.CultureInfo.InvariantCulture) & "," & Val(row.Cells("colConsumption").Value.ToString).ToString(Globalization.CultureInfo.InvariantCulture) & "," & Val(row.Cells("colScrap").Value.ToString).ToString(Globalization.CultureInfo.InvariantCulture) & "," & Val(row.Cells("colSuspense").Value.ToString).ToString(Globalization.CultureInfo.InvariantCulture) & ",'" & CurrentUser.OrganizationID & "','" & CurrentUser.LocationID & "','" & CurrentUser.UserInfoAutoID & "',0);"
                     AccessLog.Append(_MySQL)
                 End If
             Next
@@ -667,7 +667,7 @@ Public Class frmStockAudit
                     For Each row1 As DataRow In dRow.Rows
                         ' The balance is recomputed for the date currently set on the screen.
                         _StoredProcedureClass.UpdateClosingBalance(_Location, row1("ItemMAutoID").ToString, row1("SubItemID"), _AuditDateTime)
-                        _MySQL = "UPDATE tblStockLevel SET LastAuditDate='" & Format(_Audit, "dd MMM yyyy HH:mm") & "' WHERE ItemMAutoID='" & row1("ItemMAutoID").ToString & "' AND SubItemID=" & row1("SubItemID") & " AND DepartmentAutoID='" & _Location.LocationAutoID & "'"
+                        _MySQL = "UPDATE tblStockLevel SET LastAuditDate='" & _Audit.ToString("dd MMM yyyy HH:mm", Globalization.CultureInfo.InvariantCulture) & "' WHERE ItemMAutoID='" & row1("ItemMAutoID").ToString & "' AND SubItemID=" & row1("SubItemID") & " AND DepartmentAutoID='" & _Location.LocationAutoID & "'"
                         DB.ExecuteQuery(_MySQL, True)
                     Next
                 Next

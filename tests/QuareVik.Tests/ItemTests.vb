@@ -123,6 +123,11 @@ Public Class ItemTests
     <Fact>
     Public Sub AMergeMovesThePurchaseLinesToTheItemKept()
         Dim merged As String = NewItem("Flour " & NewID()), kept As String = NewItem("Maida " & NewID())
+        ' The item kept is a sub-item of another number, which the moved lines take over.
+        If CInt(Value("SELECT COUNT(*) FROM ST_Prompts WHERE PromptSeparator=2005 AND PromptValue=1 AND IsDeleted=0")) = 0 Then
+            Sql("INSERT INTO ST_Prompts (PromptSeparator, PromptValue, PromptTag, IsDeleted) VALUES (2005, 1, 'Large', 0)")
+        End If
+        Sql("UPDATE tblItemD SET SubItemID=1 WHERE ItemMAutoID=@p0", kept)
         Dim line As String = NewID()
         Sql("INSERT INTO tblPurchaseD (PurchaseDAutoID, PurchaseMAutoID, ItemMAutoID, ItemDAutoID, SubItemID, PurchaseQuantity) VALUES (@p0, @p1, @p2, @p3, 0, 5)", line, NewID(), merged, SubItem(merged))
         Try
@@ -140,6 +145,7 @@ Public Class ItemTests
             Dim moved As DataRow = Rows("SELECT * FROM tblPurchaseD WHERE PurchaseDAutoID=@p0", line).Single
             Assert.Equal(kept, moved("ItemMAutoID"))
             Assert.Equal(SubItem(kept), moved("ItemDAutoID"))
+            Assert.Equal(1, CInt(moved("SubItemID")))
             Assert.Empty(Rows("SELECT * FROM tblItemD WHERE ItemMAutoID=@p0", merged))
             Assert.Empty(Rows("SELECT * FROM tblItemM WHERE ItemMAutoID=@p0", merged))
             Assert.Contains(TestSupport.Shown, Function(s) s.Contains("Items Merged Sucessfully"))
@@ -147,6 +153,21 @@ Public Class ItemTests
         Finally
             Sql("DELETE FROM tblPurchaseD WHERE PurchaseDAutoID=@p0", line)
         End Try
+        NoErrors()
+    End Sub
+
+    <Fact>
+    Public Sub AnItemsSavedImageIsAssignedAgainWithoutBrowsing()
+        Dim item As String = NewItem("Saffron " & NewID())
+        DefaultModule._MyPath = IO.Path.GetTempPath()
+        Using b As New Drawing.Bitmap(125, 75)
+            b.Save(DefaultModule._MyPath & SubItem(item) & ".png", Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Using f As New AssignImage(SubItem(item), "Saffron")
+            f.Show()
+            Click(f.lblSelect)
+        End Using
+        Assert.Contains(TestSupport.Shown, Function(s) s.Contains("Image assign successfully"))
         NoErrors()
     End Sub
 

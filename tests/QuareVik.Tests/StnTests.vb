@@ -90,6 +90,27 @@ Public Class StnTests
         Assert.Contains("Total Qty : 6.5", text)
     End Sub
 
+    <Fact>
+    Public Sub ANoteTakingTheNumberOfADeletedNoteIsSavedOnItsOwnDate()
+        Dim rice As String = NewItem("Rice", 10)
+        Dim numbers As New List(Of Integer)
+        For Each quantity In {1.0, 2.0}
+            Using f As New frmSTN
+                f.Show()
+                StartTransfer(f)
+                AddLine(f, rice, quantity)
+                Click(f.lblUpdate)
+                Assert.Matches("^STN \d+ Updated Successfully$", f.lblStatus.Text)
+            End Using
+            Dim note As DataRow = Rows("SELECT TransactionNumber, TransactionDateTime FROM tblStockTransactionM WHERE SourceAutoID=@p0 AND IsDeleted=0", _Store).Single
+            numbers.Add(CInt(note("TransactionNumber")))
+            Assert.Equal(ApplicationEssential.MyTodaysDate.Date, CDate(note("TransactionDateTime")).Date)
+            Sql("UPDATE tblStockTransactionM SET IsDeleted=1 WHERE SourceAutoID=@p0", _Store)
+        Next
+        Assert.Equal(numbers(0), numbers(1))
+        NoErrors()
+    End Sub
+
 #Region "Helpers"
     ''' <summary>A stock item with one price-list-0 row and an opening balance at the test's store.</summary>
     Private Function NewItem(Name As String, Opening As Double) As String

@@ -240,7 +240,7 @@ Public Class frmLocationDetails
             lblStatus.Text = Nothing
             _MySQL = DLLObjects.LoadQuery.GetQuery(69)
             ' The query from the store carries a placeholder that must be replaced before it runs.
-            _MySQL = _MySQL.Replace("varLocationCategorySeparator", CStr(2040))
+            _MySQL = _MySQL.Replace("varLocationCategorySeparator", CStr(PromptSeparator.LOCATION_CATEGORY))
             dgvSearchResult.DataSource = DB.ExecuteQuery(_MySQL, True)
 
             ' The caption counts the loaded rows; with 12 rows it reads "Title [12]".

@@ -296,7 +296,7 @@ Public Class frmStockAnalysisReport
             Dim dtStockAnalysis As New DataTable
             ' A statement takes precedence, then the item ledger, then the general analysis.
             If StockStatement <> -1 Then
-                If StockStatement = 7 Then 'Non-moving items
+                If StockStatement = STOCK_STATEMENT.NON_MOVING Then
                     ' The window runs from the to date shifted by NON_MOVING_PERIOD_MONTH months
                     ' up to the to date.
                     dtStockAnalysis = _MyReports.LoadNonMovingItems(Format(Convert.ToDateTime(lblToDate.Text).AddMonths(NON_MOVING_PERIOD_MONTH), "dd MMM yyyy"), (lblToDate.Text), LocationAutoID)

@@ -322,8 +322,8 @@ Module DefaultModule
     Public Sub ItemMerge()
         Dim Authentication As New LiveLineD20.Authentication(380, True)
         Authentication.ShowDialog()
-        ' The merge form opens only when authentication returns a non-default ReturnType.
-        If Not Authentication.GetResults.ReturnType = Nothing Then
+        ' The merge form opens only when authentication grants the supervisor right.
+        If Authentication.GetResults.ReturnType = LiveLineD20.DLLObjects.MyReturnType.SupervisorRightGiven Then
             LoadItems()
             Dim MyViewer As New frmMergeItems
             MyViewer.ShowDialog()

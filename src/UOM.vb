@@ -165,7 +165,7 @@ Public Class UOM
 
             Dim QueryStr As String = Nothing
             ' The insert leaves UOMID out, so its value comes from the database, not from this
-            ' object.
+            ' object; the same batch reads it back, so a second Update edits that row.
             If _UOMID = -1 Then
                 QueryStr = "INSERT INTO [ST_UOM](UOMTitle,UOMType,UOMParentTitle,ConversionRatio,IsDefault,IsAvailable,IsDeleted) VALUES('" & _UOMTitle & "','" & _UOMType & "','" & _UOMParentTitle & "'," & _ConversionRatio.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & _IsDefault & "','" & _IsAvailable & "','" & _IsDeleted & "')"
             Else
@@ -174,7 +174,7 @@ Public Class UOM
                 QueryStr = "UPDATE [ST_UOM] SET UOMTitle='" & _UOMTitle & "',UOMType='" & _UOMType & "',UOMParentTitle='" & _UOMParentTitle & "',ConversionRatio=" & _ConversionRatio.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",IsDefault='" & _IsDefault & "',IsAvailable='" & _IsAvailable & "',IsDeleted='" & _IsDeleted & "' WHERE UOMID = " & _UOMID & ""
             End If
 
-            DB.Execute(QueryStr, True)
+            If _UOMID = -1 Then _UOMID = DB.LoadDataTable(QueryStr & "; SELECT SCOPE_IDENTITY()").Rows(0).Item(0) Else DB.Execute(QueryStr, True)
 
         Catch ex As Exception
             ShowError(Err)

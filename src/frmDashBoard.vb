@@ -289,8 +289,8 @@ Public Class frmDashBoard
         'Check User Permission and show Admin Doors Event form.
         Dim objAuthentication As New Authentication(380, True)
         objAuthentication.ShowDialog()
-        ' Only Cancel stops here. Any other return type opens the settings.
-        If (objAuthentication.GetResults.ReturnType = MyReturnType.Cancel) Then Exit Sub
+        ' Only a supervisor grant opens the settings; Cancel and every other result stop here.
+        If (objAuthentication.GetResults.ReturnType <> MyReturnType.SupervisorRightGiven) Then Exit Sub
 
         Dim objfrmSetting As New frmSetting
         objfrmSetting.ShowDialog()
@@ -354,8 +354,8 @@ Public Class frmDashBoard
         'Check User Permission
         Dim objAuthentication As New Authentication(540, False)
         objAuthentication.ShowDialog()
-        ' This check is stricter than the settings check: only a SuperVisor result opens the
-        ' audit. Cancel and every other result return.
+        ' As for the settings, only a SuperVisor result opens the audit. Cancel and every other
+        ' result return.
         If (objAuthentication.GetResults.ReturnType <> MyReturnType.SuperVisor) Then Return
 
         Dim objStockAudit As New frmStockAudit

@@ -467,12 +467,13 @@ Public Class frmIngredient
             ' Single quotes are doubled so the search text cannot break the DataTable filter
             ' expression.
             Dim RowsItems() As DataRow = _Items.Select("ItemName LIKE '%" & txtSearch.Text.Trim().Replace("'", "''") & "%'")
-            ' A single match is selected directly and its grid loaded. This path does not clear the
-            ' entry controls; only the picker path below does.
+            ' A single match is selected directly and its grid loaded. Like the picker path below,
+            ' it clears the entry controls, so no line of the previous item is saved to this one.
             If RowsItems.Length = 1 Then
                 lblSearchItem.Tag = RowsItems(0)("ItemAutoID").ToString
                 lblSearchItem.Text = RowsItems(0)("FullItemName").ToString
                 txtSearchIngredients.Focus()
+                ClearControls()
                 BindIngredientGrid(RowsItems(0)("ItemMAutoID"), RowsItems(0)("SubItemID"))
             Else
                 MyItemInfo = SetItemInfo(False, _Items, txtSearch.Text.Trim())

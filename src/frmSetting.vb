@@ -256,8 +256,8 @@ Public Class frmSetting
         LogIn.ShowDialog()
         Dim Results As Authentication.MyResults = LogIn.GetResults
 
-        ' Any result other than Cancel opens user management.
-        If Results.ReturnType = MyReturnType.Cancel Then
+        ' Only a supervisor grant opens user management, as on the F12 path.
+        If Results.ReturnType <> MyReturnType.SupervisorRightGiven Then
             Exit Sub
         Else
             Dim f As New UserManagement

@@ -141,22 +141,23 @@ Public Class frmStockAudit
             _MySQL = LoadQuery.GetQuery(LiveLineD20.DLLObjects.QuerySelect.clsUsageList)
             _MySQL = _MySQL.Replace("varLocationAutoID", lblTitle.Tag)
             ' MyFirstDate marks "never audited". In that case, all sales before the day after the
-            ' audit date count. Otherwise only sales from the last audit date through the day
-            ' after the audit date count, with BETWEEN inclusive at both ends.
+            ' audit date count. Otherwise only sales from the day after the last audit date (the
+            ' last audit counted its own day) through the day after the audit date count, with
+            ' BETWEEN inclusive at both ends.
             If LastAuditDate.Date = MyFirstDate.Date Then
                 _MySQL = _MySQL.Replace("varCondition", " AND CheckInDateTime<'" & LiveLineD20.LiveLine20Functions.FormatText(_AuditDateTime.AddDays(1), LiveLineD20.LiveLine20Functions.FormatType.DateMMMDDYYYY, 0) & "'")
             Else
-                _MySQL = _MySQL.Replace("varCondition", " AND CheckInDateTime BETWEEN '" & LiveLineD20.LiveLine20Functions.FormatText(LastAuditDate, LiveLineD20.LiveLine20Functions.FormatType.DateMMMDDYYYY, 0) & "' AND '" & LiveLineD20.LiveLine20Functions.FormatText(_AuditDateTime.AddDays(1), LiveLineD20.LiveLine20Functions.FormatType.DateMMMDDYYYY, 0) & "'")
+                _MySQL = _MySQL.Replace("varCondition", " AND CheckInDateTime BETWEEN '" & LiveLineD20.LiveLine20Functions.FormatText(LastAuditDate.AddDays(1), LiveLineD20.LiveLine20Functions.FormatType.DateMMMDDYYYY, 0) & "' AND '" & LiveLineD20.LiveLine20Functions.FormatText(_AuditDateTime.AddDays(1), LiveLineD20.LiveLine20Functions.FormatType.DateMMMDDYYYY, 0) & "'")
             End If
             Dim dt As DataTable = DB.ExecuteQuery(_MySQL, True)
             _ItemsUsages = New DataTable
             _ItemsUsages.Columns.Add("ItemMAutoID")
             _ItemsUsages.Columns.Add("SubItemID")
-            _ItemsUsages.Columns.Add("Usages")
+            _ItemsUsages.Columns.Add("Usages", System.Type.GetType("System.Double"))
             For Each dRow As DataRow In dt.Rows
                 ' Each sale row expands into one usage row per ingredient, keyed by the reference
                 ' item. Usage = SaleQuantity × IngredientQuantity, e.g. 4 sold × 0.25 = 1.0. Rows
-                ' are appended, not summed, so one ingredient can appear several times.
+                ' are appended, so one ingredient can appear several times; BindDataToGrid sums them.
                 foundrows = _dtIngredient.Select("ItemMAutoID='" & dRow("ItemAutoID") & "' AND SubItemID=" & dRow("SubItemID") & "")
                 For Each dR As DataRow In foundrows
                     Dim _Row As DataRow = _ItemsUsages.NewRow
@@ -298,9 +299,9 @@ Public Class frmStockAudit
                             .Item("Last Audit Date") = Format(Convert.ToDateTime(mRow("LastAuditDate")), "dd MMM yyyy")
                         End If
                         If _ItemsUsages.Rows.Count > 0 Then
-                            ' Only the first matching usage row is taken for the item.
+                            ' The item's usage rows, one per sold item that uses it, are summed.
                             foundrow = _ItemsUsages.Select("ItemMAutoID='" & mRow("ItemMAutoID") & "' AND SubItemID=" & mRow("SubItemID") & "")
-                            If foundrow.Length > 0 Then .Item("Usages") = foundrow(0)("Usages")
+                            If foundrow.Length > 0 Then .Item("Usages") = foundrow.Sum(Function(r) CDbl(r("Usages")))
                         End If
                         .Item("In Stock") = StockValue
                         ' Defaults: Physical Stock = In Stock − Usages and Consumption = Usages.

@@ -352,8 +352,9 @@ Public Class frmStockLevel
     Private Sub dgvSearchResult_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvSearchResult.CellContentClick
         Try
             lblStatus.Text = Nothing
-            ' Rows whose availability is DBNull are left untoggled.
-            If Not IsDBNull(dgvSearchResult.Item("colIsAvailable", dgvSearchResult.CurrentRow.Index).Value) Then
+            ' Only a click on the availability column toggles it; rows whose availability is DBNull
+            ' are left untoggled.
+            If e.ColumnIndex = dgvSearchResult.Columns("colIsAvailable").Index AndAlso Not IsDBNull(dgvSearchResult.Item("colIsAvailable", dgvSearchResult.CurrentRow.Index).Value) Then
                 dgvSearchResult.Item("colIsAvailable", dgvSearchResult.CurrentRow.Index).Value = Not dgvSearchResult.Item("colIsAvailable", dgvSearchResult.CurrentRow.Index).Value
             End If
         Catch ex As Exception

@@ -125,10 +125,18 @@ Public Class BomTests
     Public Sub ALineNeedsARecipeItemAndAnIngredient()
         Dim tag As String = NewID()
         MakeItem("Tart " & tag, Recipe, 0)
+        MakeItem("Pie " & tag, Recipe, 0)
+        MakeItem("Salt " & tag, Ingredient, 1)
         Using f = OpenBom()
             Raise(Ctl(f, "lblUpdateIngredient"), "OnClick")
             Assert.Equal("Please Select Item.", Ctl(f, "lblStatus").Text)
             PickItem(f, "Tart " & tag)
+            Raise(Ctl(f, "lblUpdateIngredient"), "OnClick")
+            Assert.Equal("Please Select Ingredient.", Ctl(f, "lblStatus").Text)
+            ' An ingredient picked for one item is not kept when another item is picked.
+            Ctl(f, "txtSearchIngredients").Text = "Salt " & tag
+            Raise(Ctl(f, "lblIngredients"), "OnClick")
+            PickItem(f, "Pie " & tag)
             Raise(Ctl(f, "lblUpdateIngredient"), "OnClick")
             Assert.Equal("Please Select Ingredient.", Ctl(f, "lblStatus").Text)
         End Using

@@ -50,6 +50,12 @@ Public Class MasterTests
                 Sql("DELETE FROM tblPurchaseD WHERE PurchaseDAutoID=@p0", line)
             End Try
         End Using
+        ' A new unit saved twice edits the row its first save inserted.
+        Dim twice As New UOM(-1) With {.UOMTitle = title & " Twice", .UOMType = "Weight / Mass", .UOMParentTitle = "Kilogram", .ConversionRatio = 1}
+        twice.Update()
+        twice.ConversionRatio = 2
+        twice.Update()
+        Assert.Equal(2.0, CDbl(Rows("SELECT ConversionRatio FROM ST_UOM WHERE UOMTitle=@p0", title & " Twice").Single()(0)))
         NoErrors()
     End Sub
 

@@ -31,6 +31,10 @@ Public Class StockTests
             r.Cells("colRackReference").Value = "A2"
             Click(f.lblUpdate)
             Assert.Equal("Stock Level Updated Successfully.", f.lblStatus.Text)
+            ' A click on the item's name leaves its availability alone.
+            f.dgvSearchResult.CurrentCell = r.Cells("colItemName")
+            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.dgvSearchResult, {New DataGridViewCellEventArgs(r.Cells("colItemName").ColumnIndex, r.Index)})
+            Assert.True(CBool(r.Cells("colIsAvailable").Value))
 
             SetLevels(r, 10, 15, 10, 20, 50)
             Click(f.lblUpdate)
@@ -114,6 +118,34 @@ Public Class StockTests
         Assert.Empty(Rows("SELECT * FROM tblStockTransactionM WHERE SourceAutoID=@p0", _Store))
         Assert.Empty(Rows("SELECT * FROM tblStockAudit WHERE SourceAutoID=@p0", _Store))
         Assert.Equal(10.0, CDbl(Rows("SELECT ClosingBalance FROM tblStockLevel WHERE ItemMAutoID=@p0 AND DepartmentAutoID=@p1", rice, _Store).Single()(0)))
+    End Sub
+
+    <Fact>
+    Public Sub AnAuditSumsTheUsagesOfEverySoldItemSinceTheDayAfterTheLastAudit()
+        Dim rice As String = NewItem("Rice")
+        Purchase(rice, 10, 2.5, Today.AddDays(-4))
+        Dim lastAudit As Date = Today.AddDays(-2)
+        Sql("UPDATE tblStockLevel SET LastAuditDate=@p0 WHERE ItemMAutoID=@p1 AND DepartmentAutoID=@p2", lastAudit, rice, _Store)
+        Dim section As String = NewID()
+        Sql("INSERT INTO tblSection (SectionAutoID, LocationAutoID) VALUES (@p0, @p1)", section, _Store)
+        Dim quantity As Double = 0.5
+        For Each dish In {NewItem("Pilaf"), NewItem("Biryani")}
+            Sql("INSERT INTO tblIngredientSetup (IngredientSetupAutoID, ItemMAutoID, ReferenceItemMAutoID, IngredientQuantity) VALUES (@p0, @p1, @p2, @p3)", NewID(), dish, rice, quantity)
+            ' Sold on the last audit's day, which that audit counted, and on the day after.
+            For Each sale In {lastAudit.AddHours(12), lastAudit.AddDays(1).AddHours(12)}
+                Sql("INSERT INTO tblInvoice30 (Invoice30AutoID, SectionAutoID, ItemAutoID, SubItemID, ItemQuantity, CheckInDateTime) VALUES (@p0, @p1, @p2, 0, 2, @p3)", NewID(), section, dish, sale)
+            Next
+            quantity = 0.25
+        Next
+        Try
+            Using f As New frmStockAudit
+                f.Show()
+                Assert.Equal(1.5, CDbl(GridRow(f.dgvSearchResult, "colItemMAutoID", rice).Cells("colUsages").Value))
+                NoErrors()
+            End Using
+        Finally
+            Sql("UPDATE tblStockLevel SET LastAuditDate=@p0 WHERE DepartmentAutoID=@p1", DefaultModule.MyFirstDate, _Store)
+        End Try
     End Sub
 
     <Fact>
